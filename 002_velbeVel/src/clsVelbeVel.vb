@@ -11,6 +11,18 @@ Public Class clsVelbeVel
 
     Public Const DemoDays As Integer = 35
 
+    ''' <summary>
+    ''' The licence levels LicenseType returns, named; each has the value of its lic* constant.
+    ''' </summary>
+    Public Enum ELicenseType
+        DEMO = licDEMO
+        PRO = licPRO
+        TRIAL = licTEMP
+        TimeLimited = licTLIMITED
+        PROPLUS = licPROPLUS
+        LIGHT = licLIGHT
+    End Enum
+
     Private iType As Integer = 0
 
     Private oLInfo As clsLicenseInfo

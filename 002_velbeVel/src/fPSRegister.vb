@@ -112,14 +112,14 @@ Partial Public Class fPSRegister
 
             Select Case oCurLicense.LicenseType
 
-                Case emLicType.Demo 'DEMO
+                Case clsVelbeVel.ELicenseType.Demo 'DEMO
                     lblLicenseLevel.Text = "DEMO"
-                Case emLicType.Trial 'TRIAL
+                Case clsVelbeVel.ELicenseType.Trial 'TRIAL
                     lblLicenseLevel.Text = "TRIAL"
                     lblExpire01.Visible = True
                     lblExpire02.Text = oCurLicense.DaysLeft.ToString
                     lblExpire02.Visible = True
-                Case emLicType.TimeLimited 'Time limited
+                Case clsVelbeVel.ELicenseType.TimeLimited 'Time limited
                     lblLicenseLevel.Text = "Time Limited"
                     lblTL01.Visible = True
                     lblTL02.Visible = True
@@ -127,9 +127,9 @@ Partial Public Class fPSRegister
                     lblExpire01.Visible = True
                     lblExpire02.Text = oCurLicense.DaysLeft.ToString
                     lblExpire02.Visible = True
-                Case emLicType.PRO 'PRO
+                Case clsVelbeVel.ELicenseType.PRO 'PRO
                     lblLicenseLevel.Text = "PRO"
-                Case emLicType.ProPlus 'PRO+ Level
+                Case clsVelbeVel.ELicenseType.ProPlus 'PRO+ Level
                     lblLicenseLevel.Text = "PRO+"
 
                 ' An unknown licence type leaves the level label with whatever text it already
@@ -638,6 +638,45 @@ Partial Public Class fPSRegister
 #End Region
 
 #Region " ** WINDOWS & CONTROLS ** "
+
+    ''' <summary>
+    ''' Step by which FadeOut and FadeIn move the dialog's Opacity on each pass; License.Register
+    ''' sets it.
+    ''' </summary>
+    Friend sngFadeInStep As Single = 0.0004
+
+    ''' <summary>
+    ''' Fades the dialog out before a panel switch. The form repaints between steps, and after 400
+    ''' ms the opacity is set to 0 at once, so a tiny step cannot hold the dialog up.
+    ''' </summary>
+    Private Sub FadeOut()
+        Dim tmStart As DateTime = Now
+        Try
+            While Me.Opacity > 0
+                Me.Opacity -= sngFadeInStep
+                Application.DoEvents()
+                If Now.Subtract(tmStart).TotalMilliseconds > 400 Then Me.Opacity = 0
+            End While
+        Catch ex As Exception
+            Me.Opacity = 0
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fades the dialog back in after a panel switch, capped at 400 ms like FadeOut.
+    ''' </summary>
+    Private Sub FadeIn()
+        Dim tmStart As DateTime = Now
+        Try
+            While Me.Opacity < 1
+                Me.Opacity += sngFadeInStep
+                Application.DoEvents()
+                If Now.Subtract(tmStart).TotalMilliseconds > 400 Then Me.Opacity = 1
+            End While
+        Catch ex As Exception
+            Me.Opacity = 1
+        End Try
+    End Sub
 
 #End Region
 

@@ -1,45 +1,6 @@
-#If (do_license = 1) Then
 Imports CommonLibrary
 Partial Public Class fRegister
     Inherits System.Windows.Forms.Form
-
-    Friend WithEvents optTrial As System.Windows.Forms.RadioButton
-    Friend WithEvents optTL As System.Windows.Forms.RadioButton
-    Friend WithEvents grpHaveKey As System.Windows.Forms.GroupBox
-    Friend WithEvents cmdRCancel As System.Windows.Forms.Button
-    Friend WithEvents cmdRApply As System.Windows.Forms.Button
-    Friend WithEvents cmdRReset As System.Windows.Forms.Button
-    Friend WithEvents txtRTLSerial As System.Windows.Forms.TextBox
-    Friend WithEvents lblTLSerial As System.Windows.Forms.Label
-    Friend WithEvents Label54 As System.Windows.Forms.Label
-    Friend WithEvents Label55 As System.Windows.Forms.Label
-    Friend WithEvents Label56 As System.Windows.Forms.Label
-    Friend WithEvents lblRDaysLeft As System.Windows.Forms.Label
-    Friend WithEvents Label58 As System.Windows.Forms.Label
-    Friend WithEvents Label59 As System.Windows.Forms.Label
-    Friend WithEvents Label60 As System.Windows.Forms.Label
-    Friend WithEvents Label61 As System.Windows.Forms.Label
-    Friend WithEvents txtRKey04 As System.Windows.Forms.TextBox
-    Friend WithEvents Label62 As System.Windows.Forms.Label
-    Friend WithEvents txtRKey03 As System.Windows.Forms.TextBox
-    Friend WithEvents Label63 As System.Windows.Forms.Label
-    Friend WithEvents txtRKey02 As System.Windows.Forms.TextBox
-    Friend WithEvents txtRCompany As System.Windows.Forms.TextBox
-    Friend WithEvents txtRLevel As System.Windows.Forms.TextBox
-    Friend WithEvents txtRUserName As System.Windows.Forms.TextBox
-    Friend WithEvents txtRKey01 As System.Windows.Forms.TextBox
-    Friend WithEvents txtREMail As System.Windows.Forms.TextBox
-    Friend WithEvents txtRSerialNo As System.Windows.Forms.TextBox
-    Friend WithEvents txtRDaysLeft As System.Windows.Forms.TextBox
-    Friend WithEvents grpRegisterLKeyInfo As System.Windows.Forms.GroupBox
-    Friend WithEvents cmdRPaste As System.Windows.Forms.Button
-    Friend WithEvents sbarExMsg As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents Label51 As System.Windows.Forms.Label
-    Friend WithEvents txRQComments As System.Windows.Forms.TextBox
-    Friend WithEvents cmdActivateTrial As System.Windows.Forms.Button
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents txRQOrder As System.Windows.Forms.TextBox
 
     Private Sub fnKey01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRKey01.TextChanged
         If txtRKey01.Text.Length >= 6 Then
@@ -305,4 +266,3 @@ Partial Public Class fRegister
 
 
 End Class
-#End If

@@ -1,0 +1,53 @@
+''' <summary>
+''' Answers the modal dialogs a test's code opens: each step waits for an open form of its type and
+''' acts on it (a click, a close), from a Windows Forms timer that ticks inside the dialog's own
+''' message loop. Forms still open after the time limit are closed, so a test fails instead of
+''' hanging.
+''' </summary>
+Friend Class DialogDriver
+    Implements IDisposable
+
+    Private ReadOnly oTimer As New Timer With {.Interval = 50}
+    Private ReadOnly oSteps As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private ReadOnly tmStart As Date = Now
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub New()
+        AddHandler oTimer.Tick, AddressOf Tick
+        oTimer.Start()
+    End Sub
+
+    Public Function Answer(Of T As Form)(ByVal oAct As Action(Of T)) As DialogDriver
+        oSteps.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) oAct(CType(f, T))))
+        Return Me
+    End Function
+
+    Private Sub Tick(sender As Object, e As EventArgs)
+        For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If oSteps.Count > 0 AndAlso oForm.GetType Is oSteps(0).Key AndAlso oForm.Visible Then
+                Dim oAct As Action(Of Form) = oSteps(0).Value
+                oSteps.RemoveAt(0)
+                Seen.Add(oForm.GetType.Name)
+                oAct(oForm)
+                Return
+            End If
+        Next
+        If Now.Subtract(tmStart).TotalSeconds > 30 Then
+            For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                Seen.Add("timed out: " & oForm.GetType.Name)
+                oForm.Close()
+            Next
+        End If
+    End Sub
+
+    Public ReadOnly Property Pending As Integer
+        Get
+            Return oSteps.Count
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        oTimer.Stop()
+        oTimer.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,94 @@
+Imports picShow
+Imports velbeVel
+Imports CommonLibrary.modCommon
+
+' Jobs P1 to P3 through the program's start, V1 and V8 through velbeVel's own classes.
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly oEnv As New TestEnvironment
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        oEnv.Dispose()
+    End Sub
+
+    Private Function Licence() As clsVelbeVel
+        Return New clsVelbeVel(oEnv.RegPath, oEnv.AppPath, "", "")
+    End Function
+
+    <Fact>
+    Public Sub P1_FirstRunOffersTheTrialAndActivateOpensThePSMRegistration()
+        Dim sOffer As String = ""
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fTrialActivation)(Sub(f)
+                                                    sOffer = f.Label2.Text
+                                                    f.cmdStartActivation.PerformClick()
+                                                End Sub) _
+                   .Answer(Of fPSRegister)(Sub(f) f.Close())
+            Assert.True(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal(0, oDriver.Pending)
+        End Using
+        Assert.Contains("FREE TRIAL is not activated", sOffer)
+        Assert.False(Licence().NewInstall)
+    End Sub
+
+    <Fact>
+    Public Sub P1_LaterGoesOnWithoutRegistering()
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fTrialActivation)(Sub(f) f.cmdCancel.PerformClick())
+            Assert.True(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal({"fTrialActivation"}, oDriver.Seen)
+        End Using
+        Assert.True(Licence().NewInstall)
+    End Sub
+
+    <Fact>
+    Public Sub P2_DemoLicenceWarnsAndRegisterNowOpensTheRegistration()
+        Licence().SaveNewInstall()
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fWarning)(Sub(f) f.cmdOK.PerformClick()).Answer(Of fPSRegister)(Sub(f) f.Close())
+            Assert.True(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal({"fWarning", "fPSRegister"}, oDriver.Seen)
+        End Using
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fWarning)(Sub(f) f.cmdCancel.PerformClick())
+            Assert.True(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal({"fWarning"}, oDriver.Seen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub V1_FirstUseRecordsSerialNumberAndWorkstationId()
+        Assert.True(Licence().NewInstall)
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fRegister)(Sub(f) f.Close())
+            Assert.True(New License().Register(oEnv.AppPath, oEnv.RegPath, "hashDigest", "FHG"))
+        End Using
+        Dim sSerial As String = RegValueRead(RegHive.LocalMachine, oEnv.RegPath, "Serial Number", Environment.Is64BitOperatingSystem)
+        Assert.Matches("^\d{12}$", sSerial)
+        Assert.Matches("^[0-9a-f]{32}$", RegValueRead(RegHive.LocalMachine, oEnv.RegPath, "WStation ID", Environment.Is64BitOperatingSystem))
+    End Sub
+
+    <Fact>
+    Public Sub V8_FreshInstallReadsDemoAndKeyMakingNeedsTheAccessCode()
+        Dim oNew As clsVelbeVel = Licence()
+        oNew.SaveNewInstall()
+        Dim oLicence As clsVelbeVel = Licence()
+        Assert.Equal(clsVelbeVel.licDEMO, oLicence.LicenseType)
+        Assert.Equal("DEMO", oLicence.LicenseLevelLabel)
+        Assert.Equal(0, oLicence.DaysLeft)
+        Assert.Equal(New Date, oLicence.ExpirationDate)
+        Assert.False(oLicence.ValidateKEY())
+        Assert.False(oLicence.ValidateNewKEY("ABCDEF-PSM30DW-ABCD-ABCDEFGH", "PSM"))
+        Assert.False(oLicence.ValidateNewKEY("short", "PSM"))
+        Assert.Equal("picShow With Tunes", oLicence.AppName("PSM"))
+
+        Assert.Equal("", oLicence.CreateNewKey(clsVelbeVel.licPRO, "not the code"))
+        Dim ex As ApplicationException = Assert.Throws(Of ApplicationException)(Function() clsVelbeVel.InstallDateFromSerial(oLicence.LicenseInfo.SerialNO, "not the code"))
+        Assert.Contains("Invalid Access Code", ex.Message)
+        Dim oFromString As New clsVelbeVel("", "", "serial number=000123456789" & vbLf & "application code=PSM", "not the code")
+        Assert.Equal("", oFromString.LicenseInfo.SerialNO)
+        Assert.Equal("", oFromString.LicenseInfo.ApplicationCode)
+    End Sub
+
+End Class
