@@ -151,7 +151,7 @@ Public Class clsOptions
             Try
                 ' Snaps down to a multiple of 0.25. For example, 1.3 becomes 130, 130 \ 25 = 5, 5
                 ' x 0.25 = 1.25. A value too large for Long throws and resets the speed to 2.
-                sngSpeed = CSng(CType(CSng(value * 100), Long) \ 25 * 0.25)
+                sngSpeed = CSng((CType(CSng(value * 100), Long) \ 25) * 0.25)
             Catch ex As Exception
                 sngSpeed = 2
             End Try

@@ -49,6 +49,43 @@ Partial Public Class photoSwaper
 
     Private iScreenDPI As Integer = 0
 
+    ''' <summary>
+    ''' Starts the show from the first photo: the two slide forms and the bar, the first photo, and
+    ''' the timer that shows the next one every clsOptions.SlideShowSpeed seconds.
+    ''' </summary>
+    Public Sub StartShow()
+        bShowCanceled = False
+        bPaused = False
+        oOptions.CurrentSlide = -1
+        ' The timer exists before the forms do, since the bar can pause or close the show while
+        ' the first photo fades in.
+        tmrMouseMove = New Timer
+        AddHandler tmrMouseMove.Tick, AddressOf tmrMouseMove_Tick
+        SetupBase()
+        LoadNextPhoto()
+        tmrMouseMove.Interval = CInt(oOptions.SlideShowSpeed * 1000)
+        tmrMouseMove.Enabled = Not (bPaused OrElse ClosingShow)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the pause and starts the timer again; the bar hands this to its play button, space
+    ''' and the cursor leaving it.
+    ''' </summary>
+    Public Sub ResumeShow()
+        bPaused = False
+        If Not ClosingShow Then tmrMouseMove.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the next photo while the show is not paused. The interval follows the speed, so a
+    ''' speed set on the bar holds from the next photo on.
+    ''' </summary>
+    Private Sub tmrMouseMove_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        If bPaused OrElse ClosingShow Then Return
+        tmrMouseMove.Interval = CInt(oOptions.SlideShowSpeed * 1000)
+        LoadNextPhoto()
+    End Sub
+
     Private Sub SetupBase()
         Try
             Dim tmpGraphic As Graphics

@@ -1,17 +1,34 @@
+Imports System.IO
+Imports CommonLibrary
+Imports photoSwap
+Imports TunePlayer
 Imports velbeVel
 
 ''' <summary>
-''' The start of picShow With Tunes: the licence through velbeVel, then the show.
+''' The start of picShow With Tunes: the licence through velbeVel, then the show of the photo folder
+''' named by the first argument, with the music tracks named by the others.
 ''' </summary>
 Module modMain
     Friend Const APP_CODE As String = "PSM"
     Friend Const APP_NAME As String = "picShow With Tunes"
     Friend Const REG_PATH As String = "SOFTWARE\picShow With Tunes"
+    Friend ReadOnly IMAGE_EXTENSIONS() As String = {"jpg", "jpeg", "png", "bmp", "gif", "tif", "tiff"}
+
+    Friend oOptions As clsOptions
+    Friend oPlayer As clsTunePlayer
+    Friend oShow As photoSwaper
+    Private bShowEnded As Boolean = False
 
     <STAThread()> _
     Public Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
         If Not CheckLicense(My.Application.Info.DirectoryPath, REG_PATH) Then Return
+        If args.Length = 0 Then
+            MsgBox("Usage: picShow <photo folder> [track ...]")
+            Return
+        End If
+        ' A show stopped while its first photo still fades in has ended before the loop would start.
+        If StartShow(args) AndAlso Not bShowEnded Then Application.Run()
     End Sub
 
     ''' <summary>
@@ -42,5 +59,73 @@ Module modMain
                 End If
         End Select
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Starts the show of the folder args(0) with the tracks that follow. False when the folder
+    ''' holds no photo to show.
+    ''' </summary>
+    Friend Function StartShow(ByVal args() As String) As Boolean
+        bShowEnded = False
+        oOptions = New clsOptions
+        oOptions.SourceLocation = args(0)
+        oOptions.PlaybackTracks = args.Skip(1).ToList
+        oOptions.FileExtensions = IMAGE_EXTENSIONS.ToList
+        oPlayer = New clsTunePlayer(oOptions.PlaybackTracks)
+
+        Dim cPhotos As Dictionary(Of Integer, picInfo) = LoadPhotos(oOptions)
+        If cPhotos.Count = 0 Then
+            MsgBox("No photos to show in " & oOptions.SourceLocation)
+            Return False
+        End If
+
+        Dim oVolume As New clsPlayVInfo
+        oVolume.CurrentVolume = oPlayer.Volume
+        oVolume.NewVolume = oPlayer.Volume
+        oShow = New photoSwaper(cPhotos, oOptions, oVolume, AddressOf ShowFinished, AddressOf ChangeVolume, AddressOf oPlayer.SkipTrack, AddressOf SetSpeed)
+        oShow.StartShow()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The folder's photos (with its subfolders when IncludeSubs) that no extension, size or date
+    ''' filter leaves out, in the order they were taken.
+    ''' </summary>
+    Friend Function LoadPhotos(ByVal oNOptions As clsOptions) As Dictionary(Of Integer, picInfo)
+        Dim eSearch As SearchOption = If(oNOptions.IncludeSubs, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)
+        Dim cFound As New List(Of picInfo)
+        For Each sFile As String In Directory.GetFiles(oNOptions.SourceLocation, "*", eSearch)
+            If oNOptions.ExtFiltered(sFile) OrElse oNOptions.SizeFiltered(sFile) Then Continue For
+            Dim oPhoto As New picInfo(sFile, oNOptions.UsePictureTakenDate)
+            If Not oNOptions.DateFiltered(oPhoto) Then cFound.Add(oPhoto)
+        Next
+        cFound.Sort(New PhotoDateComparer)
+
+        Dim cPhotos As New Dictionary(Of Integer, picInfo)
+        For i As Integer = 0 To cFound.Count - 1
+            cPhotos.Add(i, cFound(i))
+        Next
+        Return cPhotos
+    End Function
+
+    Private Sub ShowFinished(ByVal bShowFinished As Boolean, ByVal sngFadeStep As Single)
+        bShowEnded = True
+        Application.ExitThread()
+    End Sub
+
+    ''' <summary>
+    ''' Hands the requested volume and mute to the tune player and answers with what it applied.
+    ''' </summary>
+    Private Function ChangeVolume(ByVal oRequest As clsPlayVInfo) As clsPlayVInfo
+        oPlayer.SetVolume(oRequest.NewVolume, oRequest.NewMute)
+        Dim oApplied As clsPlayVInfo = oRequest.Clone
+        oApplied.CurrentVolume = oPlayer.Volume
+        oApplied.CurrentMute = oPlayer.Mute
+        Return oApplied
+    End Function
+
+    Private Function SetSpeed(ByVal sngNSpeed As Single) As Single
+        oOptions.SlideShowSpeed = sngNSpeed
+        Return oOptions.SlideShowSpeed
     End Function
 End Module

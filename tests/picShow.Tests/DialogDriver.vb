@@ -2,7 +2,7 @@
 ''' Answers the modal dialogs a test's code opens: each step waits for an open form of its type and
 ''' acts on it (a click, a close), from a Windows Forms timer that ticks inside the dialog's own
 ''' message loop. Forms still open after the time limit are closed, so a test fails instead of
-''' hanging.
+''' hanging (a loop of Application.Run is ended too).
 ''' </summary>
 Friend Class DialogDriver
     Implements IDisposable
@@ -37,6 +37,7 @@ Friend Class DialogDriver
                 Seen.Add("timed out: " & oForm.GetType.Name)
                 oForm.Close()
             Next
+            Application.ExitThread()
         End If
     End Sub
 

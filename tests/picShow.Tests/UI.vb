@@ -1,0 +1,90 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the form tests share: a message pump, the user's clicks and keys on forms and controls
+''' (raised through the controls' own OnClick, OnKeyDown and OnKeyPress, as a real press raises
+''' them), and test photos.
+''' </summary>
+Friend Module UI
+
+    Friend Sub Pump(ByVal dSeconds As Double, Optional ByVal fUntil As Func(Of Boolean) = Nothing)
+        Dim tmEnd As Date = Now.AddSeconds(dSeconds)
+        While Now < tmEnd
+            Application.DoEvents()
+            If fUntil IsNot Nothing AndAlso fUntil() Then Return
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Sub Raise(ByVal oControl As Control, ByVal sMethod As String, ByVal oArgs As EventArgs)
+        GetType(Control).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oControl, {oArgs})
+    End Sub
+
+    Friend Sub Click(ByVal oControl As Control)
+        Raise(oControl, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Friend Sub Press(ByVal oControl As Control, ByVal eKey As Keys)
+        Raise(oControl, "OnKeyDown", New KeyEventArgs(eKey))
+    End Sub
+
+    Friend Sub Type(ByVal oControl As Control, ByVal cKey As Char)
+        Raise(oControl, "OnKeyPress", New KeyPressEventArgs(cKey))
+    End Sub
+
+    Friend Function Open(Of T As Form)() As List(Of T)
+        Return Application.OpenForms.OfType(Of T).ToList
+    End Function
+
+    ''' <summary>
+    ''' A JPEG of one colour, or of noise (which makes a file of well over 150 KB at 900 x 600),
+    ''' with an EXIF date taken and orientation when given.
+    ''' </summary>
+    Friend Function Jpeg(ByVal sFile As String, ByVal iWidth As Integer, ByVal iHeight As Integer, ByVal oColor As Color,
+                         Optional ByVal bNoise As Boolean = False, Optional ByVal sTaken As String = Nothing, Optional ByVal iOrientation As Integer = 0) As String
+        Using bmp As New Bitmap(iWidth, iHeight, PixelFormat.Format24bppRgb)
+            Dim bd As BitmapData = bmp.LockBits(New Rectangle(0, 0, iWidth, iHeight), ImageLockMode.WriteOnly, bmp.PixelFormat)
+            Dim abPixels(bd.Stride * iHeight - 1) As Byte
+            If bNoise Then
+                Call New Random(iWidth + iHeight).NextBytes(abPixels)
+            Else
+                For i As Integer = 0 To abPixels.Length - 3 Step 3
+                    abPixels(i) = oColor.B : abPixels(i + 1) = oColor.G : abPixels(i + 2) = oColor.R
+                Next
+            End If
+            Runtime.InteropServices.Marshal.Copy(abPixels, 0, bd.Scan0, abPixels.Length)
+            bmp.UnlockBits(bd)
+            Using oStream As New MemoryStream()
+                bmp.Save(oStream, ImageFormat.Jpeg)
+                Dim abJpeg() As Byte = oStream.ToArray
+                Dim abExif() As Byte = If(sTaken Is Nothing AndAlso iOrientation = 0, New Byte() {}, ExifSegment(If(sTaken, "2000:01:01 00:00:00"), Math.Max(iOrientation, 1)))
+                File.WriteAllBytes(sFile, abJpeg.Take(2).Concat(abExif).Concat(abJpeg.Skip(2)).ToArray)
+            End Using
+        End Using
+        Return sFile
+    End Function
+
+    ''' <summary>
+    ''' An APP1 segment: IFD0 with the orientation and a pointer to the EXIF IFD, which holds the
+    ''' date taken.
+    ''' </summary>
+    Private Function ExifSegment(ByVal sTaken As String, ByVal iOrientation As Integer) As Byte()
+        Dim oTiff As New MemoryStream()
+        Dim w As New BinaryWriter(oTiff)
+        Dim abDate() As Byte = Text.Encoding.ASCII.GetBytes(sTaken & ControlChars.NullChar)
+        w.Write(Text.Encoding.ASCII.GetBytes("II")) : w.Write(CShort(42)) : w.Write(8)
+        w.Write(CShort(2))
+        w.Write(CShort(&H112)) : w.Write(CShort(3)) : w.Write(1) : w.Write(CShort(iOrientation)) : w.Write(CShort(0))
+        w.Write(CUShort(&H8769)) : w.Write(CShort(4)) : w.Write(1) : w.Write(8 + 30)
+        w.Write(0)
+        w.Write(CShort(1))
+        w.Write(CUShort(&H9003)) : w.Write(CShort(2)) : w.Write(abDate.Length) : w.Write(8 + 30 + 18)
+        w.Write(0)
+        w.Write(abDate)
+        Dim abBody() As Byte = Text.Encoding.ASCII.GetBytes("Exif" & ControlChars.NullChar & ControlChars.NullChar).Concat(oTiff.ToArray).ToArray
+        Return New Byte() {&HFF, &HE1, CByte((abBody.Length + 2) >> 8), CByte((abBody.Length + 2) And &HFF)}.Concat(abBody).ToArray
+    End Function
+
+End Module
