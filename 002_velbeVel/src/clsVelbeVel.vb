@@ -124,6 +124,16 @@ Public Class clsVelbeVel
         End Get
     End Property
 
+    ''' <summary>
+    ''' When a time-limited serial would expire on this install: the install date from the serial
+    ''' number plus the time-limited serial read as hexadecimal seconds.
+    ''' </summary>
+    Friend ReadOnly Property ExpirationDate(ByVal sTLSerial As String) As Date
+        Get
+            Return InstallDateFromSerial().AddSeconds(Convert.ToInt64(sTLSerial, 16))
+        End Get
+    End Property
+
     Public ReadOnly Property DaysLeft() As Integer
         Get
             Try

@@ -394,7 +394,7 @@ Partial Public Class fPSRegister
         End Try
     End Sub
 
-    Private Sub cmdRCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRCancel.Click
         Try
             FadeOut()
             With Me
@@ -408,7 +408,7 @@ Partial Public Class fPSRegister
         End Try
     End Sub
 
-    Private Sub cmdRPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRPaste.Click
         Try
             With Me
                 .txtRKey01.Text = .sK01
@@ -428,7 +428,7 @@ Partial Public Class fPSRegister
         End Try
     End Sub
 
-    Private Sub txtRTLSerial_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRTLSerial_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRTLSerial.TextChanged
         Try
             Me.txtRTLSerial.Visible = True
             Me.lblRDaysLeft.Visible = True
@@ -441,12 +441,21 @@ Partial Public Class fPSRegister
         End Try
     End Sub
 
-    Private Sub txtRTLSerial_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtRTLSerial_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRTLSerial.Validated
         CalculateDaysLeft()
     End Sub
 
+    ''' <summary>
+    ''' Days left of the time-limited serial typed, by the rule of clsVelbeVel.ExpirationDate; empty
+    ''' for a serial that is not hexadecimal.
+    ''' </summary>
     Private Sub CalculateDaysLeft()
-
+        Try
+            Dim iDays As Integer = oCurLicense.ExpirationDate(Me.txtRTLSerial.Text.Trim).Subtract(Now).TotalDays
+            Me.txtRDaysLeft.Text = iDays.ToString
+        Catch ex As Exception
+            Me.txtRDaysLeft.Text = ""
+        End Try
     End Sub
 
     Private Function fnBytesToString(ByVal arrSource() As Byte) As String
@@ -500,12 +509,12 @@ Partial Public Class fPSRegister
 
     End Sub
 
-    Private Sub sbarExMsg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sbarExMsg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbarExMsg.TextChanged
         ' The status label shows only while it has text, so clearing Text hides it.
         Me.sbarExMsg.Visible = (Me.sbarExMsg.Text.Length > 0)
     End Sub
 
-    Private Sub cmdRApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRApply.Click
 
         Try
             With Me

@@ -169,12 +169,16 @@ Partial Public Class fRegister
 
     End Sub
 
+    ''' <summary>
+    ''' Days left of the time-limited serial typed: the install date from the serial number plus the
+    ''' serial read as hexadecimal seconds, less now. A serial that is not hexadecimal leaves it empty.
+    ''' </summary>
     Private Sub CalculateDaysLeft()
         Try
-
-
+            Dim iDays As Integer = oCurLicense.ExpirationDate(txtRTLSerial.Text.Trim).Subtract(Now).TotalDays
+            txtRDaysLeft.Text = iDays.ToString
         Catch ex As Exception
-
+            txtRDaysLeft.Text = ""
         End Try
 
     End Sub
