@@ -1,14 +1,14 @@
 ''' <summary>
-''' Answers the modal dialogs a test's code opens: each step waits for an open form of its type and
-''' acts on it (a click, a close), from a Windows Forms timer that ticks inside the dialog's own
-''' message loop. Forms still open after the time limit are closed, so a test fails instead of
-''' hanging (a loop of Application.Run is ended too).
+''' Answers the modal dialogs a test's code opens: each step waits for an open form that it
+''' recognises and acts on it (a click, a close), from a Windows Forms timer that ticks inside the
+''' dialog's own message loop. Forms still open after the time limit are closed, and a loop of
+''' Application.Run is ended, so a test fails instead of hanging.
 ''' </summary>
 Friend Class DialogDriver
     Implements IDisposable
 
     Private ReadOnly oTimer As New Timer With {.Interval = 50}
-    Private ReadOnly oSteps As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private ReadOnly oSteps As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly tmStart As Date = Now
     Public ReadOnly Seen As New List(Of String)
 
@@ -18,17 +18,29 @@ Friend Class DialogDriver
     End Sub
 
     Public Function Answer(Of T As Form)(ByVal oAct As Action(Of T)) As DialogDriver
-        oSteps.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) oAct(CType(f, T))))
+        Return Answer(Function(f) f.GetType Is GetType(T), Sub(f) oAct(CType(f, T)))
+    End Function
+
+    Public Function Answer(ByVal fIs As Func(Of Form, Boolean), ByVal oAct As Action(Of Form)) As DialogDriver
+        oSteps.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(fIs, oAct))
         Return Me
+    End Function
+
+    ''' <summary>Clicks the button of a MsgBox whose text, without its mnemonic, is sButton.</summary>
+    Public Function AnswerMessageBox(ByVal sButton As String) As DialogDriver
+        Return Answer(Function(f) f.GetType.Name = "MessageBoxForm",
+                      Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = sButton).PerformClick())
     End Function
 
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If oSteps.Count > 0 AndAlso oForm.GetType Is oSteps(0).Key AndAlso oForm.Visible Then
+            If oSteps.Count > 0 AndAlso oForm.Visible AndAlso oSteps(0).Key(oForm) Then
                 Dim oAct As Action(Of Form) = oSteps(0).Value
                 oSteps.RemoveAt(0)
                 Seen.Add(oForm.GetType.Name)
-                oAct(oForm)
+                ' Run from the message loop, not inside Tick, so that the timer goes on ticking in
+                ' any dialog the action opens.
+                oForm.BeginInvoke(oAct, oForm)
                 Return
             End If
         Next
