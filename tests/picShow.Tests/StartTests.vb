@@ -58,6 +58,36 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub P3_TrialWithNoDaysLeftWarnsAndCancelEndsTheProgram()
+        ' The install is recorded 31 days ago; the trial is then activated through the registration.
+        Dim oInstall As Process = Process.Start(New ProcessStartInfo("faketime", String.Format("-f -31d mono ""{0}"" install ""{1}"" ""{2}""", New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath, oEnv.RegPath, oEnv.AppPath)) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim sErrors As String = oInstall.StandardError.ReadToEnd
+        oInstall.WaitForExit()
+        Assert.True(oInstall.ExitCode = 0, sErrors)
+        Assert.False(Licence().NewInstall)
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fPSRegister)(Sub(f)
+                                               f.cmdCTrial.PerformClick()
+                                               f.cmdActivateTrial.PerformClick()
+                                           End Sub)
+            Call New License().Register(oEnv.AppPath, oEnv.RegPath, modMain.APP_NAME, modMain.APP_CODE, True)
+        End Using
+        Assert.Equal(clsVelbeVel.licTEMP, Licence().LicenseType)
+        Assert.True(Licence().DaysLeft <= 0)
+
+        Dim sWarning As String = ""
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fLicWarning)(Sub(f)
+                                               sWarning = f.lbMessage.Text
+                                               f.cmdCancel.PerformClick()
+                                           End Sub)
+            Assert.False(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal(0, oDriver.Pending)
+        End Using
+        Assert.Contains("expired", sWarning)
+    End Sub
+
+    <Fact>
     Public Sub V1_FirstUseRecordsSerialNumberAndWorkstationId()
         Assert.True(Licence().NewInstall)
         Using oDriver As New DialogDriver
