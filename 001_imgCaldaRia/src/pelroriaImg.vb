@@ -35,8 +35,8 @@ Public Class pelroriaImg
                 '-- Check input values
                 If rectCrop.X < 0 Then rectCrop.X = 0
                 If rectCrop.Y < 0 Then rectCrop.Y = 0
-                If rectCrop.Width > bmpSrc.Width Then rectCrop.Width = bmpSrc.Width
-                If rectCrop.Height > bmpSrc.Height Then rectCrop.Height = bmpSrc.Height
+                If rectCrop.Width > bmpSrc.Width - rectCrop.X Then rectCrop.Width = bmpSrc.Width - rectCrop.X
+                If rectCrop.Height > bmpSrc.Height - rectCrop.Y Then rectCrop.Height = bmpSrc.Height - rectCrop.Y
 
                 ' 1bpp pages stay 1bpp so they can be saved with CCITT Group 4, which accepts only
                 ' bilevel images. Every other format goes through 24bpp RGB and is saved with LZW.
@@ -167,9 +167,9 @@ Public Class pelroriaImg
             Else
                 iLeft = (tRect.Left + (8 - (tRect.Left Mod 8))) / 8 + 1
             End If
-            ' Without this, a Left of 0 (remainder 0, under 4) would compute byte 1 and leave
-            ' pixels 0 to 7 unwritten.
-            If tRect.Left = 0 Then iLeft = 0
+            ' A Left on a byte boundary (remainder 0, under 4) starts at its own byte: Left 16
+            ' starts at byte 2, not 3.
+            If tRect.Left Mod 8 = 0 Then iLeft = tRect.Left \ 8
             Dim iRightBorder As Int32 = tRect.Left + tRect.Width
             ' A right edge more than 4 pixels past a byte boundary rounds up, otherwise down. An
             ' edge at 30 whites through pixel 31; an edge at 28 whites only through pixel 23.

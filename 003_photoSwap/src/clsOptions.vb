@@ -8,7 +8,7 @@ Public Class clsOptions
     Public Const SOURCE_CD As Integer = &H2
 
 
-    Private sDestination As String 'Absolute path to the destination root
+    Private sDestination As String = "" 'Absolute path to the destination root
     Private sSource As String = "" 'Absolute path to the source root location
     Private iSourcetDrive As Integer = SOURCE_HD
     Private bSubs As Boolean = True

@@ -91,6 +91,12 @@ Public Class ImgCaldaRiaTests
             Assert.Equal(New Size(50, 40), oCut.Size)
             Assert.False(IsWhite(oCut.GetPixel(25, 20)))
         End Using
+        ' A crop past the right edge keeps the part inside the page.
+        Dim sPast As String = Target(".tif")
+        Assert.True(pelroriaImg.CropImage(sSource, sPast, New Rectangle(60, 10, 80, 30), False))
+        Using oPast As New Bitmap(sPast)
+            Assert.Equal(New Size(40, 30), oPast.Size)
+        End Using
         Assert.True(File.Exists(sSource))
     End Sub
 
@@ -145,6 +151,13 @@ Public Class ImgCaldaRiaTests
         Assert.True(Bit(oUp, 0, 0))
         Assert.True(Bit(oUp, 31, 0))
         Assert.False(Bit(oUp, 32, 0))
+
+        ' Any left edge on a byte boundary starts at its own byte.
+        Dim oOnByte As Bitmap = pelroriaImg.WhiteOut(New Bitmap(64, 1, PixelFormat.Format1bppIndexed), New Rectangle(16, 0, 32, 1))
+        Assert.False(Bit(oOnByte, 15, 0))
+        Assert.True(Bit(oOnByte, 16, 0))
+        Assert.True(Bit(oOnByte, 47, 0))
+        Assert.False(Bit(oOnByte, 48, 0))
     End Sub
 
     <Fact>

@@ -77,6 +77,9 @@ Public Class PhotoSwapClassTests
         Assert.Equal(2.0!, oClone.SlideShowSpeed)
         oClone.FileExtensions.Add("png")
         Assert.Equal({"jpg"}, oOptions.FileExtensions)
+        Dim oNoDestination As New clsOptions With {.SourceLocation = "/photos", .AutoRotate = True}
+        Assert.Equal("/photos", oNoDestination.Clone.SourceLocation)
+        Assert.True(oNoDestination.Clone.AutoRotate)
 
         oOptions.LastRoot = "/photos"
         oOptions.LastStartDate = New Date(2020, 1, 1)
