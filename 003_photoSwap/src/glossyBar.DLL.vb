@@ -250,6 +250,7 @@ Public Class glossyBar
             ' was already up with its timer running.
             Me.lbPaused.Visible = Me.tmrChecForExit.Enabled
             Me.TopMost = True
+            Me.BringToFront()
             'Usamos la secuencia para buscar la aparición más suavecita
             While Me.Opacity < 0.95
                 Try
@@ -465,6 +466,7 @@ Public Class glossyBar
             ' TopMost is reasserted after each skip so the bar stays above the slideshow window
             ' after the photo changes.
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try
@@ -505,6 +507,7 @@ Public Class glossyBar
         Try
             Me.SkipPhotos.Invoke(-11)
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try
@@ -545,6 +548,7 @@ Public Class glossyBar
         Try
             Me.SkipPhotos.Invoke(-21)
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try
@@ -578,6 +582,7 @@ Public Class glossyBar
         Try
             Me.SkipPhotos.Invoke(19)
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try
@@ -611,6 +616,7 @@ Public Class glossyBar
         Try
             Me.SkipPhotos.Invoke(9)
             Me.TopMost = True
+            Me.BringToFront()
 
         Catch ex As Exception
 
@@ -645,6 +651,7 @@ Public Class glossyBar
         Try
             Me.SkipPhotos.Invoke(4)
             Me.TopMost = True
+            Me.BringToFront()
 
         Catch ex As Exception
 
@@ -940,6 +947,7 @@ Public Class glossyBar
             ' This uses the same offset as the other skip buttons: -2 steps back one photo.
             Me.SkipPhotos.Invoke(-2)
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try
@@ -981,6 +989,7 @@ Public Class glossyBar
             ' With the offset of one, 0 means the next photo.
             Me.SkipPhotos.Invoke(0)
             Me.TopMost = True
+            Me.BringToFront()
         Catch ex As Exception
 
         End Try

@@ -115,6 +115,7 @@ Partial Public Class photoSwaper
             fSlides(iBottomIDX).Show()
 
             fSlides(iTopIDX).TopMost = True
+            fSlides(iTopIDX).BringToFront()
 
             Try
                 Dim tmNow As Date = Now
@@ -360,6 +361,7 @@ Partial Public Class photoSwaper
             fSlides(iTopIDX).Opacity = 1
             fSlides(iBottomIDX).Opacity = 0
             fSlides(iBottomIDX).TopMost = True
+            fSlides(iBottomIDX).BringToFront()
             Application.DoEvents()
 
             dNow = Now

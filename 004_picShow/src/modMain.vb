@@ -28,7 +28,19 @@ Module modMain
             Return
         End If
         ' A show stopped while its first photo still fades in has ended before the loop would start.
-        If StartShow(args) AndAlso Not bShowEnded Then Application.Run()
+        If StartShow(args) AndAlso Not bShowEnded Then
+            AddHandler Application.Idle, AddressOf EndWhenShowEnded
+            Application.Run()
+            RemoveHandler Application.Idle, AddressOf EndWhenShowEnded
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A stop during a photo change ends the loop of that change's DoEvents, where Mono drops the
+    ''' quit: the program's own loop ends it again once it is idle.
+    ''' </summary>
+    Private Sub EndWhenShowEnded(ByVal sender As Object, ByVal e As EventArgs)
+        If bShowEnded Then Application.ExitThread()
     End Sub
 
     ''' <summary>
@@ -89,11 +101,12 @@ Module modMain
 
     ''' <summary>
     ''' The folder's photos (with its subfolders when IncludeSubs) that no extension, size or date
-    ''' filter leaves out, in the order they were taken.
+    ''' filter leaves out, in the order they were taken; none when the folder does not exist.
     ''' </summary>
     Friend Function LoadPhotos(ByVal oNOptions As clsOptions) As Dictionary(Of Integer, picInfo)
         Dim eSearch As SearchOption = If(oNOptions.IncludeSubs, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)
         Dim cFound As New List(Of picInfo)
+        If Not Directory.Exists(oNOptions.SourceLocation) Then Return New Dictionary(Of Integer, picInfo)
         For Each sFile As String In Directory.GetFiles(oNOptions.SourceLocation, "*", eSearch)
             If oNOptions.ExtFiltered(sFile) OrElse oNOptions.SizeFiltered(sFile) Then Continue For
             Dim oPhoto As New picInfo(sFile, oNOptions.UsePictureTakenDate)

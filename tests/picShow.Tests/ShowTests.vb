@@ -81,13 +81,23 @@ Public Class ShowTests
     End Sub
 
     <Fact>
+    Public Sub P4_AMissingFolderHasNoPhotosToShow()
+        Using oDriver As New DialogDriver
+            oDriver.AnswerMessageBox("OK")
+            Assert.False(modMain.StartShow({Path.Combine(sDir, "missing"), "one.mp3"}))
+            Assert.Equal({"MessageBoxForm"}, oDriver.Seen)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub P4_TheDateIsDrawnOnThePhotoAndAutoRotateTurnsIt()
         oOptions.AutoRotate = True
         oOptions.ShowPictureDate = True
-        ' libgdiplus reads EXIF only from larger files, so the turned photo is noise.
+        ' libgdiplus reads EXIF only from larger files, so the turned photo is noise; its EXIF is
+        ' in Motorola byte order.
         Dim cPhotos As New Dictionary(Of Integer, picInfo) From {
             {0, New picInfo(Jpeg(Path.Combine(sDir, "white.jpg"), 300, 200, Color.White), True)},
-            {1, New picInfo(Jpeg(Path.Combine(sDir, "turned.jpg"), 900, 600, Color.White, True, "2020:05:06 07:08:09", 6), True)}}
+            {1, New picInfo(Jpeg(Path.Combine(sDir, "turned.jpg"), 900, 600, Color.White, True, "2020:05:06 07:08:09", 6, True), True)}}
         Assert.Equal(6, cPhotos(1).PictureOrientation)
         Call New photoSwaper(cPhotos, oOptions, New clsPlayVInfo, Sub(b, s) bFinished = b, Function(v) v, Sub() Return, Function(s) s).StartShow()
 
@@ -197,6 +207,24 @@ Public Class ShowTests
             Assert.Equal({"fTrialActivation", "glossyBar"}, oDriver.Seen)
         End Using
         Assert.Empty(Open(Of fFullScreen))
+    End Sub
+
+    <Fact>
+    Public Sub P9_AStopDuringAPhotoChangeEndsTheProgram()
+        BigPhotos()
+        Dim tmStart As Date = Now
+        Using oEnv As New TestEnvironment, oDriver As New DialogDriver
+            ' Once the program's loop runs, the stop waits in the queue for the DoEvents of the
+            ' photo change that Next starts.
+            oDriver.Answer(Of fTrialActivation)(Sub(f) f.cmdCancel.PerformClick()) _
+                   .Answer(Function(f) TypeOf f Is glossyBar AndAlso Application.MessageLoop,
+                           Sub(f)
+                               f.BeginInvoke(New Action(Sub() Click(CType(f, glossyBar).picStop)))
+                               Click(CType(f, glossyBar).picNext)
+                           End Sub)
+            modMain.Main({sDir})
+        End Using
+        Assert.True(Now.Subtract(tmStart).TotalSeconds < 20, "the program went on after the stop")
     End Sub
 
 End Class

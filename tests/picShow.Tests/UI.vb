@@ -43,7 +43,7 @@ Friend Module UI
     ''' with an EXIF date taken and orientation when given.
     ''' </summary>
     Friend Function Jpeg(ByVal sFile As String, ByVal iWidth As Integer, ByVal iHeight As Integer, ByVal oColor As Color,
-                         Optional ByVal bNoise As Boolean = False, Optional ByVal sTaken As String = Nothing, Optional ByVal iOrientation As Integer = 0) As String
+                         Optional ByVal bNoise As Boolean = False, Optional ByVal sTaken As String = Nothing, Optional ByVal iOrientation As Integer = 0, Optional ByVal bBigEndian As Boolean = False) As String
         Using bmp As New Bitmap(iWidth, iHeight, PixelFormat.Format24bppRgb)
             Dim bd As BitmapData = bmp.LockBits(New Rectangle(0, 0, iWidth, iHeight), ImageLockMode.WriteOnly, bmp.PixelFormat)
             Dim abPixels(bd.Stride * iHeight - 1) As Byte
@@ -59,7 +59,7 @@ Friend Module UI
             Using oStream As New MemoryStream()
                 bmp.Save(oStream, ImageFormat.Jpeg)
                 Dim abJpeg() As Byte = oStream.ToArray
-                Dim abExif() As Byte = If(sTaken Is Nothing AndAlso iOrientation = 0, New Byte() {}, ExifSegment(If(sTaken, "2000:01:01 00:00:00"), Math.Max(iOrientation, 1)))
+                Dim abExif() As Byte = If(sTaken Is Nothing AndAlso iOrientation = 0, New Byte() {}, ExifSegment(If(sTaken, "2000:01:01 00:00:00"), Math.Max(iOrientation, 1), bBigEndian))
                 File.WriteAllBytes(sFile, abJpeg.Take(2).Concat(abExif).Concat(abJpeg.Skip(2)).ToArray)
             End Using
         End Using
@@ -68,22 +68,26 @@ Friend Module UI
 
     ''' <summary>
     ''' An APP1 segment: IFD0 with the orientation and a pointer to the EXIF IFD, which holds the
-    ''' date taken.
+    ''' date taken; in Intel ("II") or, when bBigEndian, Motorola ("MM") byte order.
     ''' </summary>
-    Private Function ExifSegment(ByVal sTaken As String, ByVal iOrientation As Integer) As Byte()
-        Dim oTiff As New MemoryStream()
-        Dim w As New BinaryWriter(oTiff)
+    Private Function ExifSegment(ByVal sTaken As String, ByVal iOrientation As Integer, ByVal bBigEndian As Boolean) As Byte()
+        Dim oTiff As New List(Of Byte)
+        Dim Put = Sub(lValue As Long, iSize As Integer)
+                      Dim ab() As Byte = BitConverter.GetBytes(lValue).Take(iSize).ToArray
+                      If bBigEndian Then Array.Reverse(ab)
+                      oTiff.AddRange(ab)
+                  End Sub
         Dim abDate() As Byte = Text.Encoding.ASCII.GetBytes(sTaken & ControlChars.NullChar)
-        w.Write(Text.Encoding.ASCII.GetBytes("II")) : w.Write(CShort(42)) : w.Write(8)
-        w.Write(CShort(2))
-        w.Write(CShort(&H112)) : w.Write(CShort(3)) : w.Write(1) : w.Write(CShort(iOrientation)) : w.Write(CShort(0))
-        w.Write(CUShort(&H8769)) : w.Write(CShort(4)) : w.Write(1) : w.Write(8 + 30)
-        w.Write(0)
-        w.Write(CShort(1))
-        w.Write(CUShort(&H9003)) : w.Write(CShort(2)) : w.Write(abDate.Length) : w.Write(8 + 30 + 18)
-        w.Write(0)
-        w.Write(abDate)
-        Dim abBody() As Byte = Text.Encoding.ASCII.GetBytes("Exif" & ControlChars.NullChar & ControlChars.NullChar).Concat(oTiff.ToArray).ToArray
+        oTiff.AddRange(Text.Encoding.ASCII.GetBytes(If(bBigEndian, "MM", "II"))) : Put(42, 2) : Put(8, 4)
+        Put(2, 2)
+        Put(&H112, 2) : Put(3, 2) : Put(1, 4) : Put(iOrientation, 2) : Put(0, 2)
+        Put(&H8769, 2) : Put(4, 2) : Put(1, 4) : Put(8 + 30, 4)
+        Put(0, 4)
+        Put(1, 2)
+        Put(&H9003, 2) : Put(2, 2) : Put(abDate.Length, 4) : Put(8 + 30 + 18, 4)
+        Put(0, 4)
+        oTiff.AddRange(abDate)
+        Dim abBody() As Byte = Text.Encoding.ASCII.GetBytes("Exif" & ControlChars.NullChar & ControlChars.NullChar).Concat(oTiff).ToArray
         Return New Byte() {&HFF, &HE1, CByte((abBody.Length + 2) >> 8), CByte((abBody.Length + 2) And &HFF)}.Concat(abBody).ToArray
     End Function
 
