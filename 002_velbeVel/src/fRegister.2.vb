@@ -30,7 +30,7 @@ Partial Public Class fRegister
         Try
             ' The level is worked out only when the fourth segment changes. The second segment
             ' must therefore already be complete before the fourth is typed, or the status shows
-            ' N/A.
+            ' N/A. Focus moves on to APPLY only once the segment holds its eight characters.
             If (txtRKey04.Text.Length >= 8) Then
                 txtRKey04.Text = txtRKey04.Text.Substring(0, 8).ToUpper()
             End If
@@ -44,28 +44,28 @@ Partial Public Class fRegister
                         lblTLSerial.Visible = False
                         txtRDaysLeft.Visible = False
                         lblRDaysLeft.Visible = False
-                        cmdRApply.Focus()
+                        If txtRKey04.Text.Length >= 8 Then cmdRApply.Focus()
                         sbarStatus.Text = "The new license level is: DEMO"
                     Case "30DW"                         ' TRIAL (30 DAYS)
                         txtRTLSerial.Visible = False
                         lblTLSerial.Visible = False
                         txtRDaysLeft.Visible = True
                         lblRDaysLeft.Visible = True
-                        cmdRApply.Focus()
+                        If txtRKey04.Text.Length >= 8 Then cmdRApply.Focus()
                         sbarStatus.Text = "The new license level is: TRIAL (30 DAYS)"
                     Case "01DW"                         ' PRO
                         txtRTLSerial.Visible = False
                         lblTLSerial.Visible = False
                         txtRDaysLeft.Visible = False
                         lblRDaysLeft.Visible = False
-                        cmdRApply.Focus()
+                        If txtRKey04.Text.Length >= 8 Then cmdRApply.Focus()
                         sbarStatus.Text = "The new license level is: PRO"
                     Case "PPDW"
                         txtRTLSerial.Visible = False
                         lblTLSerial.Visible = False
                         txtRDaysLeft.Visible = False
                         lblRDaysLeft.Visible = False
-                        cmdRApply.Focus()
+                        If txtRKey04.Text.Length >= 8 Then cmdRApply.Focus()
                         sbarStatus.Text = "The new license level is: PRO+"
                     Case "TLDW"                         ' TIME LIMITED
                         txtRTLSerial.Visible = True
@@ -75,7 +75,7 @@ Partial Public Class fRegister
                         ' Only the time-limited level calculates the days left. The trial level
                         ' shows the days-left fields without filling them here.
                         Call CalculateDaysLeft()
-                        cmdRApply.Focus()
+                        If txtRKey04.Text.Length >= 8 Then cmdRApply.Focus()
                         sbarStatus.Text = "The new license level is: TIME LIMITED"
                     Case Else
                         sbarStatus.Text = "The new license level is: N/A"

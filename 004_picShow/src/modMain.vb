@@ -46,7 +46,7 @@ Module modMain
     ''' <summary>
     ''' Shows the dialog the licence calls for: the trial offer on a new install, the register
     ''' reminder for a DEMO licence, the expiry warning for a trial or time-limited licence with no
-    ''' days left. False when the program must end.
+    ''' days left, whose CONTINUE opens the registration. False when the program must end.
     ''' </summary>
     Friend Function CheckLicense(ByVal sAppPath As String, ByVal sRegPath As String) As Boolean
         Dim oLicense As New clsVelbeVel(sRegPath, sAppPath, "", "")
@@ -66,8 +66,16 @@ Module modMain
                 If oLicense.DaysLeft <= 0 Then
                     Using oExpired As New fLicWarning
                         oExpired.cmdCancel.Visible = True
-                        If oExpired.ShowDialog() = DialogResult.Cancel Then Return False
+                        oExpired.cmdContinue.Visible = True
+                        If oExpired.ShowDialog() <> DialogResult.OK Then Return False
                     End Using
+                    ' CONTINUE: the registration (no trial), then the licence as it reads now.
+                    Call New License().Register(sAppPath, sRegPath, APP_NAME, APP_CODE, False)
+                    oLicense = New clsVelbeVel(sRegPath, sAppPath, "", "")
+                    Select Case oLicense.LicenseType
+                        Case clsVelbeVel.licTEMP, clsVelbeVel.licTLIMITED
+                            Return oLicense.DaysLeft > 0
+                    End Select
                 End If
         End Select
         Return True

@@ -120,15 +120,21 @@ Public Class RegistrationTests
         ' The key again, from the clipboard, after the stored one is gone: a wrong one is refused.
         RegValueWrite(RegHive.LocalMachine, oEnv.RegPath, "License Key", "", Environment.Is64BitOperatingSystem)
         Dim asParts() As String = sKey.Split("-"c)
+        Dim sFocus As String = ""
         Register(sAppCode, True, Sub(f)
                                      Ctl(Of Button)(f, "cmdCHaveKey").PerformClick()
                                      Ctl(Of TextBox)(f, "txtRKey01").Text = asParts(0)
                                      Ctl(Of TextBox)(f, "txtRKey02").Text = asParts(1)
                                      Ctl(Of TextBox)(f, "txtRKey03").Text = asParts(2)
-                                     Ctl(Of TextBox)(f, "txtRKey04").Text = "00000000"
+                                     ' Typed by hand: where the focus is after each character.
+                                     For Each cKey As Char In "00000000"
+                                         Ctl(Of TextBox)(f, "txtRKey04").Text &= cKey
+                                         sFocus &= If(Ctl(Of Button)(f, "cmdRApply").Focused, "A", If(Ctl(Of TextBox)(f, "txtRKey04").Focused, "4", "?"))
+                                     Next
                                      Ctl(Of Button)(f, "cmdRApply").PerformClick()
                                  End Sub)
         Assert.Equal("", Registry("License Key"))
+        If sAppCode = "FHG" Then Assert.Equal("4444444A", sFocus)
 
         Clipboard.SetText("Your key: " & sKey & vbCrLf)
         Dim sDays As String = "", sNotHex As String = "", sLevel As String = ""

@@ -58,7 +58,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub P3_TrialWithNoDaysLeftWarnsAndCancelEndsTheProgram()
+    Public Sub P3_TrialWithNoDaysLeftWarnsCancelEndsAndContinueOpensTheRegistration()
         ' The install is recorded 31 days ago; the trial is then activated through the registration.
         Dim oInstall As Process = Process.Start(New ProcessStartInfo("faketime", String.Format("-f -31d mono ""{0}"" install ""{1}"" ""{2}""", New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath, oEnv.RegPath, oEnv.AppPath)) With {.UseShellExecute = False, .RedirectStandardError = True})
         Dim sErrors As String = oInstall.StandardError.ReadToEnd
@@ -85,6 +85,19 @@ Public Class StartTests
             Assert.Equal(0, oDriver.Pending)
         End Using
         Assert.Contains("expired", sWarning)
+
+        ' CONTINUE opens the registration, without the trial; the licence is still expired after it.
+        Dim bTrialOffered As Boolean = True
+        Using oDriver As New DialogDriver
+            oDriver.Answer(Of fLicWarning)(Sub(f) f.cmdContinue.PerformClick()) _
+                   .Answer(Of fPSRegister)(Sub(f)
+                                               bTrialOffered = f.bAllowTrial
+                                               f.Close()
+                                           End Sub)
+            Assert.False(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
+            Assert.Equal({"fLicWarning", "fPSRegister"}, oDriver.Seen)
+        End Using
+        Assert.False(bTrialOffered)
     End Sub
 
     <Fact>
