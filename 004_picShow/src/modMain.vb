@@ -112,9 +112,9 @@ Module modMain
     ''' filter leaves out, in the order they were taken; none when the folder does not exist.
     ''' </summary>
     Friend Function LoadPhotos(ByVal oNOptions As clsOptions) As Dictionary(Of Integer, picInfo)
+        If Not Directory.Exists(oNOptions.SourceLocation) Then Return New Dictionary(Of Integer, picInfo)
         Dim eSearch As SearchOption = If(oNOptions.IncludeSubs, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)
         Dim cFound As New List(Of picInfo)
-        If Not Directory.Exists(oNOptions.SourceLocation) Then Return New Dictionary(Of Integer, picInfo)
         For Each sFile As String In Directory.GetFiles(oNOptions.SourceLocation, "*", eSearch)
             If oNOptions.ExtFiltered(sFile) OrElse oNOptions.SizeFiltered(sFile) Then Continue For
             Dim oPhoto As New picInfo(sFile, oNOptions.UsePictureTakenDate)

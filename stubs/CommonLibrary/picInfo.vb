@@ -21,8 +21,9 @@ Public Class picInfo
                 Using oImage As Image = Image.FromStream(oStream, False, False)
                     For Each oItem As PropertyItem In oImage.PropertyItems
                         If oItem.Id = EXIF_ORIENTATION AndAlso oItem.Len >= 2 Then
-                            ' libgdiplus hands the value over in the file's byte order ("II" or "MM"), GDI+
-                            ' in the machine's: an orientation (1 to 8) is the non-zero byte in either.
+                            ' libgdiplus hands the value over in the file's byte order ("II" or
+                            ' "MM"), GDI+ in the machine's: an orientation (1 to 8) is the non-zero
+                            ' byte in either.
                             iOrientation = Math.Max(oItem.Value(0), oItem.Value(1))
                         ElseIf oItem.Id = EXIF_DATE_TAKEN AndAlso bUsePictureTakenDate Then
                             Dim sTaken As String = Text.Encoding.ASCII.GetString(oItem.Value).TrimEnd(ControlChars.NullChar)

@@ -87,17 +87,17 @@ Public Class StartTests
         Assert.Contains("expired", sWarning)
 
         ' CONTINUE opens the registration, without the trial; the licence is still expired after it.
-        Dim bTrialOffered As Boolean = True
+        Dim bTrialAllowed As Boolean = True
         Using oDriver As New DialogDriver
             oDriver.Answer(Of fLicWarning)(Sub(f) f.cmdContinue.PerformClick()) _
                    .Answer(Of fPSRegister)(Sub(f)
-                                               bTrialOffered = f.bAllowTrial
+                                               bTrialAllowed = f.bAllowTrial
                                                f.Close()
                                            End Sub)
             Assert.False(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
             Assert.Equal({"fLicWarning", "fPSRegister"}, oDriver.Seen)
         End Using
-        Assert.False(bTrialOffered)
+        Assert.False(bTrialAllowed)
     End Sub
 
     <Fact>
