@@ -32,12 +32,12 @@ Partial Public Class fPSRegister
 #Region " Registration "
 
     Private Sub fnPhoneRegistration(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdTPhone.Click
+        Dim frm As New fTxtMsg
         Try
             sbarExMsg.Text = ""
 
             Dim dRWidth As Integer
             Dim iRowStart As Integer
-            Dim frm As New fTxtMsg
             Dim txtMessage As StringBuilder
 
             If Me.ValidateFieldInput = True Then
@@ -235,6 +235,7 @@ Partial Public Class fPSRegister
             ' frm is created before the validation check, so it is disposed on both paths.
             frm.Dispose()
         Catch ex As Exception
+            frm.Dispose()
             MsgBox(ex.Message, )
             Me.sbarExMsg.Text = ex.Message
         End Try

@@ -442,7 +442,7 @@ Partial Public Class fPSRegister
 
     ''' <summary>
     ''' Validates the form, saves the entered data locally, then opens a prefilled request e-mail.
-    ''' Errors are shown, then rethrown.
+    ''' Errors are shown.
     ''' </summary>
     Private Sub fnCreateEMail(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTEMail.Click
         Dim submitButton As Button
@@ -597,16 +597,15 @@ Partial Public Class fPSRegister
             sBody.Append(oCurLicense.LicenseInfo.LMatrix)
             sBody.Append("%0A")
 
-            ' Spaces are escaped last, after the whole body is built. No other character is
-            ' escaped here.
+            ' Subject and body are percent-encoded last, after the whole body is built, the "%0A"
+            ' line breaks as line feeds.
             sEMailAddress = sEMailAddress.Replace(" ", "%20")
-            sSubject = sSubject.Replace(" ", "%20")
-            Dim sNewBody As String = sBody.ToString.Replace(" ", "%20")
+            sSubject = Uri.EscapeDataString(sSubject)
+            Dim sNewBody As String = Uri.EscapeDataString(sBody.ToString.Replace("%0A", vbLf))
             Me.OpenEmail(sEMailAddress, sSubject, sNewBody)
         Catch ex As Exception
             MsgBox(ex.Message)
             sbarExMsg.Text = ex.Message
-            Throw ex
         End Try
     End Sub
 

@@ -227,8 +227,8 @@ Partial Public Class fRegister
 
             bInputOK = ValidateFieldInput()
 
-            ' A failed validation ends up in the Catch below: it is shown, written to the status
-            ' bar and then rethrown.
+            ' A failed validation ends up in the Catch below: it is shown and written to the status
+            ' bar.
             If Not bInputOK Then Throw New ApplicationException("Data entry validation failed (471)")
 
             Try
@@ -374,18 +374,16 @@ Partial Public Class fRegister
             sb.Append(oCurLicense.LicenseInfo.LMatrix)
             sb.Append("%0A")
 
-            ' Only spaces are encoded at this point. The line breaks were already written as
-            ' "%0A".
+            ' Subject and body are percent-encoded whole for the mailto URL, the "%0A" line breaks
+            ' written above as line feeds.
             sTo = sTo.Replace(" ", "%20")
-            sSubject = sSubject.Replace(" ", "%20")
-            sBody = sb.ToString.Replace(" ", "%20")
+            sSubject = Uri.EscapeDataString(sSubject)
+            sBody = Uri.EscapeDataString(sb.ToString.Replace("%0A", vbLf))
 
             OpenEmail(sTo, sSubject, sBody)
         Catch ex As Exception
             MsgBox(ex.Message)
             sbarExMsg.Text = ex.Message
-            ' The exception is passed on to the click event's caller after it has been shown.
-            Throw ex
         End Try
     End Sub
 
@@ -620,6 +618,7 @@ CleanUp:
             ' Reached both after the dialog closes and from the validation GoTo.
             oFTxtMsg.Dispose()
         Catch ex As Exception
+            If Not IsNothing(oFTxtMsg) Then oFTxtMsg.Dispose()
             MsgBox(ex.Message)
             sbarExMsg.Text = ex.Message
         End Try

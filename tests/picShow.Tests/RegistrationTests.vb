@@ -44,11 +44,11 @@ Public Class RegistrationTests
     <Theory>
     <InlineData("FHG")>
     <InlineData("PSM")>
-    Public Sub V3_V5_RequestFilledCheckedSavedAndShownForThePhone(ByVal sAppCode As String)
+    Public Sub V3_V4_V5_RequestFilledCheckedSavedAndShownForThePhone(ByVal sAppCode As String)
         File.WriteAllText(Path.Combine(oEnv.AppPath, "LUInfo.bin"), "company name=ACME" & vbCrLf & "first name=Jane" & vbCrLf & "last name=Doe" & vbCrLf & "email=jane@acme.example" & vbCrLf)
         Dim sParentFile As String = Path.Combine(oEnv.AppPath, "..", "pelroriaUInfo.bin")
         File.WriteAllText(sParentFile, "email=old@acme.example" & vbCrLf)
-        Dim sFilled As String = "", sMissing As String = "", sRequest As String = ""
+        Dim sFilled As String = "", sMissing As String = "", sMissingByMail As String = "", sRequest As String = ""
 
         Register(sAppCode, False,
                  Sub(f)
@@ -56,6 +56,8 @@ Public Class RegistrationTests
                      Ctl(Of Button)(f, "cmdCPRO").PerformClick()
                      sFilled = String.Join("|", {"txRQCompany", "txRQFirstName", "txRQLastName", "txRQEMail", "txRQOrder"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text))
                      Ctl(Of TextBox)(f, "txRQFirstName").Text = ""
+                     Ctl(Of Button)(f, "cmdTEMail").PerformClick()
+                     sMissingByMail = ExMessage(f)
                      Ctl(Of Button)(f, "cmdTPhone").PerformClick()
                      sMissing = ExMessage(f)
                      Ctl(Of TextBox)(f, "txRQFirstName").Text = "Jane"
@@ -63,7 +65,7 @@ Public Class RegistrationTests
                      Ctl(Of TextBox)(f, "txRQZip").Text = "12345"
                      Ctl(Of Button)(f, "cmdTPhone").PerformClick()
                  End Sub,
-                 Sub(d) d.AnswerMessageBox("Yes").AnswerMessageBox("OK").Answer(Of fTxtMsg)(
+                 Sub(d) d.AnswerMessageBox("Yes").AnswerMessageBox("OK").AnswerMessageBox("Yes").AnswerMessageBox("OK").Answer(Of fTxtMsg)(
                      Sub(t)
                          sRequest = t.txtMessage.Text
                          t.mnuCopyTXT.PerformClick()
@@ -72,6 +74,7 @@ Public Class RegistrationTests
 
         Assert.Equal("ACME|Jane|Doe|jane@acme.example|", sFilled)
         Assert.Equal("Please enter required fields:" & vbCrLf & "FIRST NAME", sMissing)
+        Assert.Equal(sMissing, sMissingByMail)
         Assert.Contains("License Type: PRO", sRequest)
         Assert.Contains("Order Number: ORD-7", sRequest)
         Assert.Contains("Serial Number: " & Registry("Serial Number"), sRequest)
