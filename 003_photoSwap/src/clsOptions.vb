@@ -383,7 +383,7 @@ Public Class clsOptions
 
     Public Sub RestePlayOptions()
         Me.LastRoot = ""
-        Me.LastIncludeSubs = Not LastIncludeSubs
+        Me.LastIncludeSubs = False
         ' Nothing becomes year 1, which the getters report as unset.
         Me.LastStartDate = Nothing
         Me.LastEndDate = Nothing

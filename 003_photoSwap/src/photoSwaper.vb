@@ -348,11 +348,15 @@ Partial Public Class photoSwaper
 
                 nhGraf.Dispose()
                 nfont.Dispose()
+                nTxtBrush.Dispose()
             End If
 
             fBar.lbNowShowing.Text = "Now showing:" & vbNewLine & (oOptions.CurrentSlide + 1).ToString & " OF " & cPhInstances.Count.ToString
-            ' The picture box gets a clone because nPhoto is disposed on the next line.
+            ' The picture box gets a clone because nPhoto is disposed below, and the photo it
+            ' showed before is disposed once replaced.
+            Dim oShown As Image = fSlides(iBottomIDX).picPhoto.Image
             fSlides(iBottomIDX).picPhoto.Image = nPhoto.Clone()
+            If oShown IsNot Nothing Then oShown.Dispose()
 
             nPhoto.Dispose()
 
@@ -410,23 +414,27 @@ Partial Public Class photoSwaper
             Dim nPhoto As Bitmap
             nppostPath = cPhInstances(oOptions.CurrentSlide).PicturePath
             nPhoto = Bitmap.FromFile(nppostPath)
+            Dim oLoaded As Image = nPhoto
 
             If oOptions.AutoRotate = True Then
                 ' Only 3, 6 and 8 are rotated, by 180, 90 and 270. RotateImage returns other
                 ' values as an unrotated copy.
                 If cPhInstances(oOptions.CurrentSlide).PictureOrientation >= 2 Then _
-                    nPhoto = RotateImage(nPhoto.Clone, cPhInstances(oOptions.CurrentSlide).PictureOrientation)
+                    nPhoto = RotateImage(oLoaded, cPhInstances(oOptions.CurrentSlide).PictureOrientation)
             End If
 
             ' A fixed 72 DPI keeps the date font calculation in LoadNextPhoto independent of each
             ' file's stored resolution.
             nPhoto.SetResolution(72, 72)
 
-            Return nPhoto.Clone()
+            ' The clone is returned; the photo as loaded (and turned) is released.
+            GetNextPhoto = nPhoto.Clone()
+            nPhoto.Dispose()
+            oLoaded.Dispose()
         Catch ex As Exception
             ' If a file fails to load, a blank 600 x 400 bitmap is returned so that the show keeps
             ' running.
-            Dim nPhoto As New System.Drawing.Bitmap(600, 400, Imaging.PixelFormat.Format16bppGrayScale)
+            Dim nPhoto As New System.Drawing.Bitmap(600, 400, Imaging.PixelFormat.Format24bppRgb)
             Return nPhoto
         End Try
     End Function
@@ -532,7 +540,7 @@ Partial Public Class photoSwaper
                     Return oldImage
             End Select
 
-            newImage = CType(pelroriaImg.RotateImage(oldImage, rotateType).Clone, Image)
+            newImage = pelroriaImg.RotateImage(oldImage, rotateType)
             oldImage.Dispose()
             Return newImage
 

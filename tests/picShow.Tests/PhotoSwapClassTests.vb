@@ -86,7 +86,7 @@ Public Class PhotoSwapClassTests
         oOptions.CurrentSlide = 12
         oOptions.RestePlayOptions()
         Assert.Equal("", oOptions.LastRoot)
-        Assert.True(oOptions.LastIncludeSubs)
+        Assert.False(oOptions.LastIncludeSubs)
         Assert.Equal(1, oOptions.LastStartDate.Year)
         Assert.Equal(-1, oOptions.CurrentSlide)
     End Sub

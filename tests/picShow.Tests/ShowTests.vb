@@ -95,9 +95,11 @@ Public Class ShowTests
         oOptions.ShowPictureDate = True
         ' libgdiplus reads EXIF only from larger files, so the turned photo is noise; its EXIF is
         ' in Motorola byte order.
+        File.WriteAllText(Path.Combine(sDir, "broken.jpg"), "not a photo")
         Dim cPhotos As New Dictionary(Of Integer, picInfo) From {
             {0, New picInfo(Jpeg(Path.Combine(sDir, "white.jpg"), 300, 200, Color.White), True)},
-            {1, New picInfo(Jpeg(Path.Combine(sDir, "turned.jpg"), 900, 600, Color.White, True, "2020:05:06 07:08:09", 6, True), True)}}
+            {1, New picInfo(Jpeg(Path.Combine(sDir, "turned.jpg"), 900, 600, Color.White, True, "2020:05:06 07:08:09", 6, True), True)},
+            {2, New picInfo(Path.Combine(sDir, "broken.jpg"), True)}}
         Assert.Equal(6, cPhotos(1).PictureOrientation)
         Call New photoSwaper(cPhotos, oOptions, New clsPlayVInfo, Sub(b, s) bFinished = b, Function(v) v, Sub() Return, Function(s) s).StartShow()
 
@@ -109,6 +111,12 @@ Public Class ShowTests
         Click(Open(Of fFullScreen).First.picPhoto)
         Click(Bar.picNext)
         Assert.Contains(New Size(600, 900), Open(Of fFullScreen).Select(Function(f) f.picPhoto.Image.Size))
+
+        ' A photo that does not load is a blank one, dated too; the first photo, replaced, is released.
+        Click(Bar.picNext)
+        Assert.Equal("Now showing:" & vbNewLine & "3 OF 3", Bar.lbNowShowing.Text)
+        Assert.Contains(New Size(600, 400), Open(Of fFullScreen).Select(Function(f) f.picPhoto.Image.Size))
+        Assert.ThrowsAny(Of ArgumentException)(Function() oShown.Width)
     End Sub
 
     <Fact>
