@@ -97,8 +97,7 @@ Public Class pelroriaImg
                         '-- Try to whitout all areas not involved with the crop rect
 
                         '-- Convert to 24rgb
-                        Dim tBitmap As Drawing.Bitmap = New Drawing.Bitmap(bmpSrc.Width, bmpSrc.Height, Drawing.Imaging.PixelFormat.Format24bppRgb)
-                        tBitmap = Color24BPPBitmap(bmpSrc)
+                        Dim tBitmap As Drawing.Bitmap = Color24BPPBitmap(bmpSrc)
                         bmpSrc.Dispose()
                         bmpSrc = tBitmap
 
@@ -141,6 +140,9 @@ Public Class pelroriaImg
                         Dim iciCodecs() As Drawing.Imaging.ImageCodecInfo = Drawing.Imaging.ImageCodecInfo.GetImageEncoders
                         bmpSrc.Save(sOutputPath, iciCodecs(3), iep)
                 End Select
+                ' The bitmap is released and its temp copy deleted once the output is saved.
+                bmpSrc.Dispose()
+                System.IO.File.Delete(sTmpSrc)
                 ' The result only reports whether a file exists at sOutputPath afterwards; errors
                 ' are rethrown.
                 b = System.IO.File.Exists(sOutputPath)
@@ -310,8 +312,7 @@ Public Class pelroriaImg
                     bmpSrc.Save(sOutputPath, iciFaxEncoder(3), iep)
                 Else
                     '-- Convert to 32bppArgb
-                    Dim tBitmap As Drawing.Bitmap = New Drawing.Bitmap(bmpSrc.Width, bmpSrc.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
-                    tBitmap = Color32BPPBitmap(bmpSrc)
+                    Dim tBitmap As Drawing.Bitmap = Color32BPPBitmap(bmpSrc)
                     bmpSrc.Dispose()
                     bmpSrc = tBitmap
 
@@ -330,6 +331,8 @@ Public Class pelroriaImg
                     Dim iciCodecs() As Drawing.Imaging.ImageCodecInfo = Drawing.Imaging.ImageCodecInfo.GetImageEncoders
                     bmpSrc.Save(sOutputPath, iciCodecs(3), iep)
                 End If
+                bmpSrc.Dispose()
+                System.IO.File.Delete(sTmpSrc)
                 b = System.IO.File.Exists(sOutputPath)
             End If
             Return b
@@ -361,8 +364,7 @@ Public Class pelroriaImg
             Else
                 '-- Whiteout any color image
                 '-- Convert to 32bppArgb
-                Dim tBitmap As Drawing.Bitmap = New Drawing.Bitmap(bmpSource.Width, bmpSource.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
-                tBitmap = Color32BPPBitmap(bmpSource)
+                Dim tBitmap As Drawing.Bitmap = Color32BPPBitmap(bmpSource)
                 bmpSource.Dispose()
                 bmpSource = tBitmap.Clone
                 tBitmap.Dispose()
@@ -497,7 +499,8 @@ Public Class pelroriaImg
     Public Shared Function GetPage(ByVal sSource As String, ByVal iPageNumber As Int32) As Drawing.Image
         Try
             Dim imgSource As Drawing.Image = Drawing.Image.FromFile(sSource)
-            Return GetPage(imgSource, iPageNumber)
+            GetPage = GetPage(imgSource, iPageNumber)
+            imgSource.Dispose()
         Catch ex As Exception
             Throw ex
         End Try
@@ -572,16 +575,16 @@ Public Class pelroriaImg
 
     Private Shared Function ImgMultiplier(ByVal iImgSize As Drawing.Rectangle, ByVal iClipSize As Drawing.Rectangle) As Double
         Try
-            ' The ratio is stored in an Int32, so the factor is rounded to a whole number: 1000 /
-            ' 300 gives 3, and 1000 / 600 gives 2.
+            ' The factor is the whole part of the ratio, so the enlarged clip still fits: 1000 /
+            ' 300 gives 3, and 1000 / 600 gives 1.
             Dim iX As Int32
             ' The scale comes from whichever side runs out first. For a 1000 x 800 image and a 200
             ' x 100 clip, 5 x 100 = 500 fits in 800, so the factor is 5 (1000 x 500). For a 100 x
             ' 200 clip, 10 x 200 = 2000 exceeds 800, so the factor is 800 / 200 = 4 (400 x 800).
             If ((iImgSize.Width / iClipSize.Width) * iClipSize.Height > iImgSize.Height) Then
-                iX = iImgSize.Height / iClipSize.Height
+                iX = iImgSize.Height \ iClipSize.Height
             Else
-                iX = iImgSize.Width / iClipSize.Width
+                iX = iImgSize.Width \ iClipSize.Width
             End If
 
             Return iX
@@ -647,6 +650,7 @@ Public Class pelroriaImg
                             Throw New ApplicationException("Unable to replace destination file")
                         End If
                     Else
+                        imgOutput.Dispose()
                         Throw New ApplicationException("File already exists")
                     End If
                 End If
@@ -677,6 +681,7 @@ Public Class pelroriaImg
                 End If
 
                 imgOutput.Save(sTargetPath, iciMyEncoder, iepMyEncoderParameters)
+                imgOutput.Dispose()
 
                 Return System.IO.File.Exists(sTargetPath)
             End If
@@ -699,6 +704,7 @@ Public Class pelroriaImg
                             Throw New ApplicationException("Unable to replace destination file")
                         End If
                     Else
+                        imgOutput.Dispose()
                         Throw New ApplicationException("File already exists")
                     End If
                 End If
@@ -724,6 +730,7 @@ Public Class pelroriaImg
                     iepMyEncoderParameters.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.Compression, Imaging.EncoderValue.CompressionLZW)
                 End If
                 imgOutput.Save(sTargetPath, iciMyEncoder, iepMyEncoderParameters)
+                imgOutput.Dispose()
 
                 Return System.IO.File.Exists(sTargetPath)
             End If
@@ -896,8 +903,7 @@ Public Class pelroriaImg
                     Return bmpOut
                 Case Else
                     '-- Convert to 32bppArgb
-                    Dim tBitmap As Drawing.Bitmap = New Drawing.Bitmap(bmpOut.Width, bmpOut.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
-                    tBitmap = Color32BPPBitmap(bmpOut)
+                    Dim tBitmap As Drawing.Bitmap = Color32BPPBitmap(bmpOut)
                     bmpOut.Dispose()
                     bmpOut = tBitmap
 
@@ -952,6 +958,7 @@ Public Class pelroriaImg
                 Throw New ApplicationException("Invalid target path")
             Else
                 If System.IO.File.Exists(sTargetPath) Then
+                    imgOutput.Dispose()
                     Throw New ApplicationException("File already exists")
                 End If
 
@@ -963,6 +970,7 @@ Public Class pelroriaImg
                 Dim iepMyEncoderParameters As Imaging.EncoderParameters = New Imaging.EncoderParameters(1)
                 iepMyEncoderParameters.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.Transformation, iRotation)
                 imgOutput.Save(sTargetPath, iciMyEncoder, iepMyEncoderParameters)
+                imgOutput.Dispose()
 
                 Return System.IO.File.Exists(sTargetPath)
             End If

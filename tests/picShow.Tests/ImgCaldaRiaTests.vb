@@ -219,6 +219,12 @@ Public Class ImgCaldaRiaTests
         ' 100 / 30 is 3.33: the factor is 3. A tall cut takes its factor from the height: 80 / 40 = 2.
         Assert.Equal(New Size(90, 30), pelroriaImg.CutAndBlowUp(Filled(100, 80, Color.Red), New Rectangle(0, 0, 30, 10)).Size)
         Assert.Equal(New Size(20, 80), pelroriaImg.CutAndBlowUp(Filled(100, 80, Color.Red), New Rectangle(0, 0, 10, 40)).Size)
+        ' 100 / 60 is 1.67: the factor is 1, so the whole cut, to its black right edge, fits the file's canvas.
+        Dim bmp As Bitmap = Filled(100, 80, Color.White)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.FillRectangle(Brushes.Black, 50, 0, 10, 40)
+        End Using
+        Assert.Equal(Color.Black.ToArgb, pelroriaImg.CutAndBlowUp(SavedPng(bmp), New Rectangle(0, 0, 60, 40), False).GetPixel(55, 20).ToArgb)
     End Sub
 
     <Fact>
