@@ -66,6 +66,7 @@ Public Class fWarning
 
             ' Clips the window to the outline, giving corners of radius 10.
             Me.Region = New Region(gpthRound)
+            gpthRound.Dispose()
 
             Me.BackColor = Color.DarkGray
 
