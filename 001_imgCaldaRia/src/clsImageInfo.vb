@@ -8,5 +8,5 @@ Public Class clsImageInfo
     Public Property HorizontalResolution As Single
     Public Property VerticalResolution As Single
     Public Property PageCount As Int32
-    Public Property PixelFromat As Drawing.Imaging.PixelFormat
+    Public Property PixelFormat As Drawing.Imaging.PixelFormat
 End Class

@@ -183,14 +183,14 @@ Public Class pelroriaImg
             Dim iOffset As Int32 = 0
             Dim iX As Int32 = 0
             ' Writing 255 sets all 8 bits, so every pixel in the byte becomes palette index 1.
-            Dim bX As Byte = 255
+            Dim bytWhite As Byte = 255
             For iY As Int32 = tRect.Top To tRect.Top + tRect.Height - 1
                 For iX = iLeft To iRight - 1
                     ' Offsets are not checked against the locked area, so tRect must lie inside
                     ' it.
                     iOffset = iY * tBMPData.Stride + iX
                     Try
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, bX)
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, bytWhite)
                     Catch ex As Exception
                         Throw ex
                     End Try
@@ -228,15 +228,14 @@ Public Class pelroriaImg
         Try
             Dim iOffset As Int32 = 0
             Dim iX As Int32 = 0
-            Dim iRedPixel As Byte = &H0
-            Dim iBluePixel As Byte = &HFF
+            Dim bytWhite As Byte = &HFF
             For iY As Int32 = tRect.Top To (tRect.Top + tRect.Height - 1)
                 For iX = tRect.Left To (tRect.Left + tRect.Width - 1)
                     iOffset = iY * tBMPData.Stride + (iX * 3)
                     Try
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, iBluePixel)           'Blue Pixel
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 1, iBluePixel)       'Green Pixel
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 2, iBluePixel)       'Red Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, bytWhite)             'Blue Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 1, bytWhite)         'Green Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 2, bytWhite)         'Red Pixel
                     Catch ex As Exception
                         Throw ex
                     End Try
@@ -254,16 +253,15 @@ Public Class pelroriaImg
         Try
             Dim iOffset As Int32 = 0
             Dim iX As Int32 = 0
-            Dim iRedPixel As Byte = &H0
-            Dim iBluePixel As Byte = &HFF
+            Dim bytWhite As Byte = &HFF
             For iY As Int32 = tRect.Top To (tRect.Top + tRect.Height - 1)
                 For iX = tRect.Left To (tRect.Left + tRect.Width - 1)
                     iOffset = iY * tBMPData.Stride + (iX * 4)
                     Try
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, iBluePixel)           'Blue Pixel
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 1, iBluePixel)       'Green Pixel
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 2, iBluePixel)       'Red Pixel
-                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 3, iBluePixel)       'Opaque
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset, bytWhite)             'Blue Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 1, bytWhite)         'Green Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 2, bytWhite)         'Red Pixel
+                        Runtime.InteropServices.Marshal.WriteByte(tBMPData.Scan0, iOffset + 3, bytWhite)         'Opaque
                     Catch ex As Exception
                         Throw ex
                     End Try
@@ -366,8 +364,7 @@ Public Class pelroriaImg
                 '-- Convert to 32bppArgb
                 Dim tBitmap As Drawing.Bitmap = Color32BPPBitmap(bmpSource)
                 bmpSource.Dispose()
-                bmpSource = tBitmap.Clone
-                tBitmap.Dispose()
+                bmpSource = tBitmap
 
                 '-- Lock the bitmap's bits
                 Dim rect As New Drawing.Rectangle(0, 0, bmpSource.Width, bmpSource.Height)
@@ -413,9 +410,6 @@ Public Class pelroriaImg
             Dim iLineOffset As Int32 = 0
             Dim iX As Int32
             Dim iY As Int32
-            iLineOffset = 0
-            iX = 0
-            iY = 0
             Dim bBytes32bpp() As Byte = {0, 0, 0, 0}
             Dim colT As Color
             For iY = 0 To bmp32bppInput.Height - 1
@@ -489,8 +483,7 @@ Public Class pelroriaImg
     Public Shared Function GetPage(ByVal imgSource As Image, ByVal iPageNumber As Int32) As Drawing.Image
         Try
             imgSource.SelectActiveFrame(Drawing.Imaging.FrameDimension.Page, iPageNumber)
-            Dim bmpRes As Drawing.Image = imgSource.Clone
-            Return bmpRes
+            Return imgSource.Clone
         Catch ex As Exception
             Throw ex
         End Try
@@ -573,7 +566,7 @@ Public Class pelroriaImg
     End Function
 
 
-    Private Shared Function ImgMultiplier(ByVal iImgSize As Drawing.Rectangle, ByVal iClipSize As Drawing.Rectangle) As Double
+    Private Shared Function ImgMultiplier(ByVal rectImg As Drawing.Rectangle, ByVal rectClip As Drawing.Rectangle) As Double
         Try
             ' The factor is the whole part of the ratio, so the enlarged clip still fits: 1000 /
             ' 300 gives 3, and 1000 / 600 gives 1.
@@ -581,10 +574,10 @@ Public Class pelroriaImg
             ' The scale comes from whichever side runs out first. For a 1000 x 800 image and a 200
             ' x 100 clip, 5 x 100 = 500 fits in 800, so the factor is 5 (1000 x 500). For a 100 x
             ' 200 clip, 10 x 200 = 2000 exceeds 800, so the factor is 800 / 200 = 4 (400 x 800).
-            If ((iImgSize.Width / iClipSize.Width) * iClipSize.Height > iImgSize.Height) Then
-                iX = iImgSize.Height \ iClipSize.Height
+            If ((rectImg.Width / rectClip.Width) * rectClip.Height > rectImg.Height) Then
+                iX = rectImg.Height \ rectClip.Height
             Else
-                iX = iImgSize.Width \ iClipSize.Width
+                iX = rectImg.Width \ rectClip.Width
             End If
 
             Return iX
@@ -601,7 +594,7 @@ Public Class pelroriaImg
             cInfo.Height = bmpTest.Height
             cInfo.HorizontalResolution = bmpTest.HorizontalResolution
             cInfo.PageCount = bmpTest.GetFrameCount(Drawing.Imaging.FrameDimension.Page)
-            cInfo.PixelFromat = bmpTest.PixelFormat
+            cInfo.PixelFormat = bmpTest.PixelFormat
             cInfo.VerticalResolution = bmpTest.VerticalResolution
             cInfo.Width = bmpTest.Width
             bmpTest.Dispose()
@@ -619,7 +612,7 @@ Public Class pelroriaImg
             cInfo.Height = imgSource.Height
             cInfo.HorizontalResolution = imgSource.HorizontalResolution
             cInfo.PageCount = imgSource.GetFrameCount(Drawing.Imaging.FrameDimension.Page)
-            cInfo.PixelFromat = imgSource.PixelFormat
+            cInfo.PixelFormat = imgSource.PixelFormat
             cInfo.VerticalResolution = imgSource.VerticalResolution
             cInfo.Width = imgSource.Width
             ' This overload disposes the image it is given, so callers must not use it after a
@@ -658,13 +651,9 @@ Public Class pelroriaImg
                 ' Every non-1bpp format is converted to 24bpp RGB, which drops any alpha channel.
                 If bConvertTo24 Then
                     If imgOutput.PixelFormat <> Drawing.Imaging.PixelFormat.Format1bppIndexed Then
-                        Dim tBitmap24 As Drawing.Bitmap
-                        Dim tBitmap As Drawing.Bitmap = imgOutput.Clone
-                        tBitmap24 = Color24BPPBitmap(tBitmap)
-                        tBitmap.Dispose()
+                        Dim tBitmap24 As Drawing.Bitmap = Color24BPPBitmap(imgOutput)
                         imgOutput.Dispose()
-                        imgOutput = tBitmap24.Clone
-                        tBitmap24.Dispose()
+                        imgOutput = tBitmap24
                     End If
                 End If
 
@@ -710,13 +699,9 @@ Public Class pelroriaImg
                 End If
                 If bConvertTo24 Then
                     If imgOutput.PixelFormat <> Drawing.Imaging.PixelFormat.Format1bppIndexed Then
-                        Dim tBitmap24 As Drawing.Bitmap
-                        Dim tBitmap As Drawing.Bitmap = imgOutput.Clone
-                        tBitmap24 = Color24BPPBitmap(tBitmap)
-                        tBitmap.Dispose()
+                        Dim tBitmap24 As Drawing.Bitmap = Color24BPPBitmap(imgOutput)
                         imgOutput.Dispose()
-                        imgOutput = tBitmap24.Clone
-                        tBitmap24.Dispose()
+                        imgOutput = tBitmap24
                     End If
                 End If
 
@@ -820,8 +805,7 @@ Public Class pelroriaImg
                 Case Else
                     Throw New ApplicationException("Invalid Rotation Angle - " & iAngle.ToString & " (123)")
             End Select
-            Dim bmpRes As Drawing.Bitmap = imgOriginal.Clone
-            Return bmpRes
+            Return imgOriginal.Clone
         Catch ex As Exception
             Throw ex
         End Try
@@ -843,8 +827,7 @@ Public Class pelroriaImg
                 Case Else
                     Throw New ApplicationException("Invalid Rotation Angle - " & iAngle.ToString & " (123)")
             End Select
-            Dim bmpRes As Drawing.Bitmap = bmpOriginal.Clone
-            Return bmpRes
+            Return bmpOriginal.Clone
         Catch ex As Exception
             Throw ex
         End Try
@@ -881,8 +864,8 @@ Public Class pelroriaImg
                         WhiteOut1bppRectangle(bmpData, rectL)
                     End If
                     If rectCrop.X + rectCrop.Width < bmpOut.Width Then
-                        Dim rectT As New Drawing.Rectangle(rectCrop.X + rectCrop.Width, 0, bmpOut.Width - (rectCrop.X + rectCrop.Width), rectCrop.Y + rectCrop.Height)
-                        WhiteOut1bppRectangle(bmpData, rectT)
+                        Dim rectR As New Drawing.Rectangle(rectCrop.X + rectCrop.Width, 0, bmpOut.Width - (rectCrop.X + rectCrop.Width), rectCrop.Y + rectCrop.Height)
+                        WhiteOut1bppRectangle(bmpData, rectR)
                     End If
                     If rectCrop.Y + rectCrop.Height < bmpOut.Height Then
                         Dim rectB As New Drawing.Rectangle(0, rectCrop.Y + rectCrop.Height, bmpOut.Width, bmpOut.Height - (rectCrop.Y + rectCrop.Height))
@@ -920,8 +903,8 @@ Public Class pelroriaImg
                         WhiteOut32bppRectangle(bmpData, rectL)
                     End If
                     If rectCrop.X + rectCrop.Width < bmpOut.Width Then
-                        Dim rectT As New Drawing.Rectangle(rectCrop.X + rectCrop.Width, 0, bmpOut.Width - (rectCrop.X + rectCrop.Width), rectCrop.Y + rectCrop.Height)
-                        WhiteOut32bppRectangle(bmpData, rectT)
+                        Dim rectR As New Drawing.Rectangle(rectCrop.X + rectCrop.Width, 0, bmpOut.Width - (rectCrop.X + rectCrop.Width), rectCrop.Y + rectCrop.Height)
+                        WhiteOut32bppRectangle(bmpData, rectR)
                     End If
                     If rectCrop.Y + rectCrop.Height < bmpOut.Height Then
                         Dim rectB As New Drawing.Rectangle(0, rectCrop.Y + rectCrop.Height, bmpOut.Width, bmpOut.Height - (rectCrop.Y + rectCrop.Height))

@@ -239,7 +239,7 @@ Public Class ImgCaldaRiaTests
         Dim oInMemory As clsImageInfo = pelroriaImg.ImageInfo(bmp)
         Assert.Equal(7, oInMemory.Width)
         Assert.Equal(120, oInMemory.VerticalResolution)
-        Assert.Equal(PixelFormat.Format1bppIndexed, oInMemory.PixelFromat)
+        Assert.Equal(PixelFormat.Format1bppIndexed, oInMemory.PixelFormat)
     End Sub
 
     <Fact>
