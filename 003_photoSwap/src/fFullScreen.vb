@@ -46,7 +46,7 @@ Public Class fFullScreen
         End Try
     End Sub
 
-    Private Sub picBase_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub fFullScreen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Try
             If e.KeyCode = Keys.Escape Then
                 StopShow.Invoke()
@@ -55,7 +55,7 @@ Public Class fFullScreen
         End Try
     End Sub
 
-    Private Sub picBase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub fFullScreen_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = " " Then
             ' PauseShow must be set through AddPauseShow first, and unlike the click handler
             ' nothing catches a failure here.

@@ -275,10 +275,7 @@ Public Class glossyBar
         End Try
     End Sub
 
-    ''' <summary>
-    ''' These picPause_* handlers are wired to picStop, as their Handles clauses show.
-    ''' </summary>
-    Private Sub picPause_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picStop.MouseDown
+    Private Sub picStop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picStop.MouseDown
         Try
             picStop.Image = My.Resources.SStop_03
         Catch ex As Exception
@@ -286,7 +283,7 @@ Public Class glossyBar
         End Try
     End Sub
 
-    Private Sub picPause_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles picStop.MouseEnter
+    Private Sub picStop_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles picStop.MouseEnter
         Try
             picStop.Image = My.Resources.SStop_02
         Catch ex As Exception
@@ -294,7 +291,7 @@ Public Class glossyBar
         End Try
     End Sub
 
-    Private Sub picPause_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles picStop.MouseLeave
+    Private Sub picStop_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles picStop.MouseLeave
         Try
             picStop.Image = My.Resources.SStop_01
         Catch ex As Exception
@@ -713,7 +710,7 @@ Public Class glossyBar
         End Try
     End Sub
 
-    Private Sub picPause_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picStop.MouseUp
+    Private Sub picStop_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picStop.MouseUp
         Try
             picStop.Image = My.Resources.SStop_02
         Catch ex As Exception

@@ -16,22 +16,22 @@ Partial Public Class photoSwaper
     Private ptLastMPosition As Point
     Private tmMoveStart As Date
     Private bMouseMoving As Boolean = False
-    Private Shared iCurrVolume As clsPlayVInfo
+    Private Shared oCurrVolume As clsPlayVInfo
 
     ''' <summary>
     ''' Created lazily, so a read before any assignment yields the default of 50% and unmuted.
     ''' </summary>
     Public Shared Property VolumeInfo() As clsPlayVInfo
         Get
-            If IsNothing(iCurrVolume) Then iCurrVolume = New clsPlayVInfo
-            Return iCurrVolume
+            If IsNothing(oCurrVolume) Then oCurrVolume = New clsPlayVInfo
+            Return oCurrVolume
         End Get
         Set(ByVal value As clsPlayVInfo)
-            iCurrVolume = value
+            oCurrVolume = value
         End Set
     End Property
 
-    Friend Shared tmrMouseMove As Timer
+    Friend Shared tmrNextPhoto As Timer
 
     Private ClosingShow As Boolean = False
 
@@ -59,12 +59,12 @@ Partial Public Class photoSwaper
         oOptions.CurrentSlide = -1
         ' The timer exists before the forms do, since the bar can pause or close the show while
         ' the first photo fades in.
-        tmrMouseMove = New Timer
-        AddHandler tmrMouseMove.Tick, AddressOf tmrMouseMove_Tick
+        tmrNextPhoto = New Timer
+        AddHandler tmrNextPhoto.Tick, AddressOf tmrNextPhoto_Tick
         SetupBase()
         LoadNextPhoto()
-        tmrMouseMove.Interval = CInt(oOptions.SlideShowSpeed * 1000)
-        tmrMouseMove.Enabled = Not (bPaused OrElse ClosingShow)
+        tmrNextPhoto.Interval = CInt(oOptions.SlideShowSpeed * 1000)
+        tmrNextPhoto.Enabled = Not (bPaused OrElse ClosingShow)
     End Sub
 
     ''' <summary>
@@ -73,16 +73,16 @@ Partial Public Class photoSwaper
     ''' </summary>
     Public Sub ResumeShow()
         bPaused = False
-        If Not ClosingShow Then tmrMouseMove.Enabled = True
+        If Not ClosingShow Then tmrNextPhoto.Enabled = True
     End Sub
 
     ''' <summary>
     ''' Shows the next photo while the show is not paused. The interval follows the speed, so a
     ''' speed set on the bar holds from the next photo on.
     ''' </summary>
-    Private Sub tmrMouseMove_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tmrNextPhoto_Tick(ByVal sender As Object, ByVal e As EventArgs)
         If bPaused OrElse ClosingShow Then Return
-        tmrMouseMove.Interval = CInt(oOptions.SlideShowSpeed * 1000)
+        tmrNextPhoto.Interval = CInt(oOptions.SlideShowSpeed * 1000)
         LoadNextPhoto()
     End Sub
 
@@ -125,7 +125,7 @@ Partial Public Class photoSwaper
                     ' The fade-in runs only on 64-bit systems. Elsewhere, and on any error, the
                     ' form is shown at once. After 800 ms the opacity is forced to 1.
                     While (fSlides(iTopIDX).Opacity < 1)
-                        fSlides(iTopIDX).Opacity += (oOptions.FadeInStep)
+                        fSlides(iTopIDX).Opacity += oOptions.FadeInStep
                         Application.DoEvents()
                         If Now.Subtract(tmNow).TotalMilliseconds > 800 Then fSlides(iTopIDX).Opacity = 1
                     End While
@@ -146,8 +146,8 @@ Partial Public Class photoSwaper
         Try
             fBar = New glossyBar
 
-            fBar.AddVControl(New glossyBar._VolumeControl(AddressOf VContorlRemote))
-            fBar.AddSkipTrack(New glossyBar._SkipTrack(AddressOf SkipTrackRomote))
+            fBar.AddVControl(New glossyBar._VolumeControl(AddressOf VControlRemote))
+            fBar.AddSkipTrack(New glossyBar._SkipTrack(AddressOf SkipTrackRemote))
             fBar.AddSkipPhotos(New glossyBar._SkipPhotos(AddressOf SkipPhotosLocal))
             fBar.AddRewind(New glossyBar._Rewind(AddressOf Rewind))
             fBar.AddPauseShow(New _PauseShow(AddressOf PauseShow))
@@ -243,7 +243,7 @@ Partial Public Class photoSwaper
 
     Public Sub CloseShow()
         Try
-            tmrMouseMove.Enabled = False
+            tmrNextPhoto.Enabled = False
             bPaused = False
             ' This shared flag stays set after the show closes.
             bShowCanceled = True
@@ -268,9 +268,7 @@ Partial Public Class photoSwaper
 
     Public Sub PauseShow()
         Try
-            If tmrMouseMove.Enabled Then tmrMouseMove.Enabled = False
-
-            Dim bFading As Boolean = (fSlides(iBottomIDX).Opacity < 0.9)
+            If tmrNextPhoto.Enabled Then tmrNextPhoto.Enabled = False
 
             bPaused = True
             fBar.ShowBar()
@@ -300,7 +298,7 @@ Partial Public Class photoSwaper
                 ' and 72 / DpiY converts to points. GetNextPhoto sets 72 DPI, so that factor is
                 ' normally 1. For example, a 3000 px high image shown 1000 px high gives 14 * 3 =
                 ' 42 pt.
-                Dim nfont As New Font(fSlides(iBottomIDX).lbCancel.Font.Name, CSng((14) * (iImgHeight / iDispHeight) * (72 / nhGraf.DpiY)), FontStyle.Regular)
+                Dim nfont As New Font(fSlides(iBottomIDX).lbCancel.Font.Name, CSng(14 * (iImgHeight / iDispHeight) * (72 / nhGraf.DpiY)), FontStyle.Regular)
 
 
                 Dim nTxtBrush As New SolidBrush(Color.FromArgb(100, Color.Black))
@@ -326,24 +324,24 @@ Partial Public Class photoSwaper
                 ' X is shifted right by half the box height so that the rounded left cap, drawn at
                 ' X - height / 2, stays inside the image. The margin is 3 display pixels, scaled
                 ' to image pixels.
-                Dim nDrawPoint As Point = New Point(CInt(CInt((3) * (iImgHeight / iDispHeight)) + (iHeight / 2)), CInt((3) * (iImgHeight / iDispHeight)))
+                Dim nDrawPoint As Point = New Point(CInt(CInt(3 * (iImgHeight / iDispHeight)) + (iHeight / 2)), CInt(3 * (iImgHeight / iDispHeight)))
                 Dim nRectangle As New Rectangle(nDrawPoint.X, nDrawPoint.Y, iWidth, iHeight)
 
                 nhGraf.FillRectangle(nTxtBrush, nRectangle)
 
                 ' The two half discs, 90 to 270 degrees on the left and 270 to 90 on the right,
                 ' round the ends of the rectangle into a pill shape.
-                nhGraf.FillPie(nTxtBrush, New Rectangle(CInt(nRectangle.X - ((nRectangle.Height) / 2)), nRectangle.Y, nRectangle.Height, nRectangle.Height), 90, 180)
-                nhGraf.FillPie(nTxtBrush, New Rectangle(CInt(nRectangle.X + nRectangle.Width - ((nRectangle.Height) / 2)), nRectangle.Y, nRectangle.Height, nRectangle.Height), 270, 180)
+                nhGraf.FillPie(nTxtBrush, New Rectangle(CInt(nRectangle.X - (nRectangle.Height / 2)), nRectangle.Y, nRectangle.Height, nRectangle.Height), 90, 180)
+                nhGraf.FillPie(nTxtBrush, New Rectangle(CInt(nRectangle.X + nRectangle.Width - (nRectangle.Height / 2)), nRectangle.Y, nRectangle.Height, nRectangle.Height), 270, 180)
 
                 ' The black text is drawn one display pixel down and right, then the light text
                 ' goes back at the original point, so the black copy shows as a shadow.
-                nDrawPoint.X += CInt((iImgHeight / iDispHeight))
-                nDrawPoint.Y += CInt((iImgHeight / iDispHeight))
+                nDrawPoint.X += CInt(iImgHeight / iDispHeight)
+                nDrawPoint.Y += CInt(iImgHeight / iDispHeight)
                 nhGraf.DrawString(sPhotoDate, nfont, Brushes.Black, nDrawPoint)
 
-                nDrawPoint.X -= CInt((iImgHeight / iDispHeight))
-                nDrawPoint.Y -= CInt((iImgHeight / iDispHeight))
+                nDrawPoint.X -= CInt(iImgHeight / iDispHeight)
+                nDrawPoint.Y -= CInt(iImgHeight / iDispHeight)
                 nhGraf.DrawString(sPhotoDate, nfont, Brushes.Gainsboro, nDrawPoint)
 
                 nhGraf.Dispose()
@@ -373,7 +371,7 @@ Partial Public Class photoSwaper
             ' This loop never yields, so the 2000 ms cap is the only thing that ends it when
             ' FadeInStep is zero or negative.
             While fSlides(iBottomIDX).Opacity < 1
-                fSlides(iBottomIDX).Opacity += (oOptions.FadeInStep)
+                fSlides(iBottomIDX).Opacity += oOptions.FadeInStep
                 If Now.Subtract(dNow).TotalMilliseconds > 2000 Then
                     fSlides(iBottomIDX).Opacity = 1
                 End If
@@ -410,10 +408,10 @@ Partial Public Class photoSwaper
             oOptions.CurrentSlide += iNextPhIDX
             If oOptions.CurrentSlide > (cPhInstances.Count - 1) OrElse oOptions.CurrentSlide < 0 Then oOptions.CurrentSlide = 0
 
-            Dim nppostPath As String
+            Dim sPhotoPath As String
             Dim nPhoto As Bitmap
-            nppostPath = cPhInstances(oOptions.CurrentSlide).PicturePath
-            nPhoto = Bitmap.FromFile(nppostPath)
+            sPhotoPath = cPhInstances(oOptions.CurrentSlide).PicturePath
+            nPhoto = Bitmap.FromFile(sPhotoPath)
             Dim oLoaded As Image = nPhoto
 
             If oOptions.AutoRotate = True Then
@@ -434,8 +432,7 @@ Partial Public Class photoSwaper
         Catch ex As Exception
             ' If a file fails to load, a blank 600 x 400 bitmap is returned so that the show keeps
             ' running.
-            Dim nPhoto As New System.Drawing.Bitmap(600, 400, Imaging.PixelFormat.Format24bppRgb)
-            Return nPhoto
+            Return New System.Drawing.Bitmap(600, 400, Imaging.PixelFormat.Format24bppRgb)
         End Try
     End Function
 
@@ -457,7 +454,7 @@ Partial Public Class photoSwaper
         SetSpeed = oSetSpeed
     End Sub
 
-    Public Function VContorlRemote(ByVal oVolInfo As clsPlayVInfo) As clsPlayVInfo
+    Public Function VControlRemote(ByVal oVolInfo As clsPlayVInfo) As clsPlayVInfo
         Try
             Return ChangeVolume.Invoke(oVolInfo)
         Catch ex As Exception
@@ -466,7 +463,7 @@ Partial Public Class photoSwaper
         End Try
     End Function
 
-    Public Sub SkipTrackRomote()
+    Public Sub SkipTrackRemote()
         Try
             'Skip track button hit
             SkipTrack.Invoke()
@@ -527,20 +524,20 @@ Partial Public Class photoSwaper
         Try
             Dim oldImage As Bitmap = CType(tPhoto.Clone, Bitmap)
             Dim newImage As Image
-            Dim rotateType As EncoderValue = System.Drawing.Imaging.EncoderValue.TransformRotate90
+            Dim iAngle As Integer
 
             Select Case iOrientation
                 Case 3
-                    rotateType = CType(180, EncoderValue)
+                    iAngle = pelroriaImg.ROTATE_180
                 Case 6
-                    rotateType = CType(90, EncoderValue)
+                    iAngle = pelroriaImg.ROTATE_90
                 Case 8
-                    rotateType = CType(270, EncoderValue)
+                    iAngle = pelroriaImg.ROTATE_270
                 Case Else
                     Return oldImage
             End Select
 
-            newImage = pelroriaImg.RotateImage(oldImage, rotateType)
+            newImage = pelroriaImg.RotateImage(oldImage, iAngle)
             oldImage.Dispose()
             Return newImage
 

@@ -15,7 +15,7 @@ Public Class ShowTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If photoSwaper.tmrMouseMove IsNot Nothing Then photoSwaper.tmrMouseMove.Enabled = False
+        If photoSwaper.tmrNextPhoto IsNot Nothing Then photoSwaper.tmrNextPhoto.Enabled = False
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
             oForm.Close()
         Next
@@ -126,11 +126,11 @@ Public Class ShowTests
 
         Click(oPhotoForm.picPhoto)
         Assert.True(photoSwaper.bPaused)
-        Assert.False(photoSwaper.tmrMouseMove.Enabled)
+        Assert.False(photoSwaper.tmrNextPhoto.Enabled)
         Assert.True(Bar.Opacity > 0.9)
         Click(Bar.picPlay)
         Assert.False(photoSwaper.bPaused)
-        Assert.True(photoSwaper.tmrMouseMove.Enabled)
+        Assert.True(photoSwaper.tmrNextPhoto.Enabled)
 
         Type(oPhotoForm, " "c)
         Assert.True(photoSwaper.bPaused)
@@ -141,7 +141,7 @@ Public Class ShowTests
         Cursor.Position = New Point(Bar.Left + 5, Bar.Top - 50)
         Pump(3, Function() Not photoSwaper.bPaused)
         Assert.False(photoSwaper.bPaused)
-        Assert.True(photoSwaper.tmrMouseMove.Enabled)
+        Assert.True(photoSwaper.tmrNextPhoto.Enabled)
     End Sub
 
     <Fact>
@@ -202,7 +202,7 @@ Public Class ShowTests
         Press(Open(Of fFullScreen).First, Keys.Escape)
         Assert.True(bFinished)
         Assert.Empty(Open(Of fFullScreen))
-        Assert.False(photoSwaper.tmrMouseMove.Enabled)
+        Assert.False(photoSwaper.tmrNextPhoto.Enabled)
     End Sub
 
     <Fact>
