@@ -8,7 +8,7 @@ Public Class fLicWarning
     '== Form Transitions
     '========================================================================================
 
-    Private Sub fWarning_Activated(sender As Object, _
+    Private Sub fLicWarning_Activated(sender As Object, _
     e As System.EventArgs) Handles Me.Activated
 
         Try
@@ -48,7 +48,7 @@ Public Class fLicWarning
 
     End Sub
 
-    Private Sub fWarning_FormClosing(sender As Object, _
+    Private Sub fLicWarning_FormClosing(sender As Object, _
     e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Try
@@ -81,7 +81,7 @@ Public Class fLicWarning
 
     End Sub
 
-    Private Sub fWarning_Load(sender As Object, _
+    Private Sub fLicWarning_Load(sender As Object, _
     e As System.EventArgs) Handles Me.Load
 
         Dim diameter As Integer

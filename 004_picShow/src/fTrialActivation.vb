@@ -78,12 +78,9 @@ Public Class fTrialActivation
 
 
         Try
-            Dim b As Boolean
-            b = Environment.Is64BitOperatingSystem
-
             ' Opacity stays near zero only on a 64-bit system. At 1.0 the fade-in loop in
             ' Activated is skipped.
-            If Not b Then
+            If Not Environment.Is64BitOperatingSystem Then
                 Me.Opacity = 1.0
             Else
                 Me.Opacity = 0.00004
@@ -101,7 +98,7 @@ Public Class fTrialActivation
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub cmdStartActivatio_Click(sender As System.Object, e As System.EventArgs) Handles cmdStartActivation.Click
+    Private Sub cmdStartActivation_Click(sender As System.Object, e As System.EventArgs) Handles cmdStartActivation.Click
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 

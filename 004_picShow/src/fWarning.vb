@@ -102,7 +102,7 @@ Public Class fWarning
         End Try
     End Sub
 
-    Private Sub cmdOK_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.MouseLeave, cmdCancel.MouseLeave
+    Private Sub ButtonMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.MouseLeave, cmdCancel.MouseLeave
         Try
             CType(sender, Button).FlatStyle = FlatStyle.Popup
         Catch ex As Exception
