@@ -475,7 +475,7 @@ Partial Public Class fPSRegister
 
     End Function
 
-    Private Sub txtPCity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txRQCity.Leave, txRQState.Leave, txRQAddress.Leave
+    Private Sub AllCapitals(ByVal sender As Object, ByVal e As System.EventArgs) Handles txRQCity.Leave, txRQState.Leave, txRQAddress.Leave
         Try
             Dim oTemp As TextBox = DirectCast(sender, TextBox)
             ' Runs on Leave, not on every keystroke, so typing is not disturbed. City, state and

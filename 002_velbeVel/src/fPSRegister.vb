@@ -48,9 +48,8 @@ Partial Public Class fPSRegister
     Function OpenEmail(ByVal EmailAddress As String, ByVal Subject As String, ByVal Body As String) As Boolean
         Try
             Dim mybool As Boolean = True
-            Dim URLString As String = ""
+            Dim URLString As String = EmailAddress
 
-            URLString = EmailAddress
             If URLString.Substring(0, 7).ToLower <> "mailto:" Then
                 URLString = "mailto:" + URLString
             End If
@@ -65,7 +64,7 @@ Partial Public Class fPSRegister
             End If
 
             Try
-                Dim PSinfo As Process = Process.Start(URLString)
+                Process.Start(URLString)
                 ' This hint is shown even when the client starts, because a started process does
                 ' not prove a mail window opened.
                 MsgBox("If your default email application will not start, please use the 'REGISTER BY PHONE' option.")

@@ -116,8 +116,7 @@ Partial Public Class fRegister
     Public Function OpenEmail(ByVal EmailAddress As String, ByVal Subject As String, ByVal Body As String) As Boolean
         Try
             OpenEmail = True
-            Dim mailToURL As String = ""
-            mailToURL = EmailAddress
+            Dim mailToURL As String = EmailAddress
             'Make sure that there is at least mailto  in front of the email address 
             If mailToURL.Substring(0, 7).ToLower <> "mailto:" Then mailToURL = "mailto:" & mailToURL
             'If there is a suject add it to the string 
@@ -134,7 +133,7 @@ Partial Public Class fRegister
             Try
                 ' Starting a mailto URL hands it to the default mail handler. An exception here
                 ' returns False. The phone hint is shown whenever the start call returns.
-                Dim MyProcess As Process = Process.Start(mailToURL)
+                Process.Start(mailToURL)
                 MsgBox("If your default email application will not start, please use the 'REGISTER BY PHONE' option.")
             Catch
                 OpenEmail = False

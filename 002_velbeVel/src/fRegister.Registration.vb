@@ -201,7 +201,7 @@ Partial Public Class fRegister
 
     End Function
 
-    Private Sub txtPCity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txRQAddress.Leave, txRQCity.Leave, txRQState.Leave
+    Private Sub AllCapitals(ByVal sender As Object, ByVal e As System.EventArgs) Handles txRQAddress.Leave, txRQCity.Leave, txRQState.Leave
         Try
             Dim txtX As TextBox
             txtX = sender

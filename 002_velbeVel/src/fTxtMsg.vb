@@ -11,7 +11,7 @@ Public Class fTxtMsg
 
     End Sub
 
-    Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyRTF.Click
+    Private Sub mnuCopyRTF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyRTF.Click
         ' Copy only takes the selection, so select everything first.
         txtMessage.SelectAll()
         txtMessage.Copy()
