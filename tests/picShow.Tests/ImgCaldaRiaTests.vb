@@ -1,6 +1,6 @@
 Imports imgCaldaRia
 
-' Jobs I1 to I9: pelroriaImg on images the tests make, then the rules those jobs rest on.
+' pelroriaImg on images the tests make, then the rules its helpers rest on.
 Public Class ImgCaldaRiaTests
     Implements IDisposable
 
@@ -76,7 +76,7 @@ Public Class ImgCaldaRiaTests
     End Function
 
     <Fact>
-    Public Sub I1_CropImageFileWhitesOrCutsTheBorder()
+    Public Sub CropImageFileWhitesOrCutsTheBorder()
         Dim sSource As String = SavedPng(Filled(100, 80, Color.Black))
         Dim sKept As String = Target(".tif"), sCut As String = Target(".tif")
 
@@ -101,7 +101,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I2_CropImageInMemoryOneBitAndColour()
+    Public Sub CropImageInMemoryOneBitAndColour()
         Dim bmp1 As New Bitmap(64, 16, PixelFormat.Format1bppIndexed)
         Dim oCrop1 As Bitmap = pelroriaImg.CropImage(bmp1, New Rectangle(16, 0, 16, 16))
         Assert.Equal(PixelFormat.Format1bppIndexed, oCrop1.PixelFormat)
@@ -122,7 +122,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I3_WhiteOutFileAndBitmap()
+    Public Sub WhiteOutFileAndBitmap()
         Dim sSource As String = SavedPng(Filled(40, 30, Color.Black))
         Dim sOut As String = Target(".tif")
         Assert.True(pelroriaImg.WhiteOut(sSource, sOut, New Rectangle(5, 5, 10, 10)))
@@ -161,7 +161,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I4_ConvertTo1bppTestAndIsBlack()
+    Public Sub ConvertTo1bppTestAndIsBlack()
         Dim bmp As Bitmap = Filled(16, 2, Color.Black, PixelFormat.Format32bppArgb)
         For iX As Integer = 0 To 7
             bmp.SetPixel(iX, 0, Color.White)
@@ -183,7 +183,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I5_GetPageAndGetPageCountOfAMultiPageImage()
+    Public Sub GetPageAndGetPageCountOfAMultiPageImage()
         Dim sFile As String = Target(".tif")
         File.WriteAllBytes(sFile, TwoPageTiff())
         Assert.Equal(2, pelroriaImg.GetPageCount(sFile))
@@ -198,7 +198,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I6_CutAndBlowUpFromFileAndImage()
+    Public Sub CutAndBlowUpFromFileAndImage()
         Dim bmp As Bitmap = Filled(100, 80, Color.White)
         Using g As Graphics = Graphics.FromImage(bmp)
             g.FillRectangle(Brushes.Black, 0, 0, 20, 10)
@@ -228,7 +228,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I7_ImageInfoOfAFileAndOfAnImage()
+    Public Sub ImageInfoOfAFileAndOfAnImage()
         Dim oInfo As clsImageInfo = pelroriaImg.ImageInfo(SavedPng(Filled(30, 20, Color.Green)))
         Assert.Equal(30, oInfo.Width)
         Assert.Equal(20, oInfo.Height)
@@ -253,7 +253,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I8_SaveImageToTiffAndItsReplaceRules()
+    Public Sub SaveImageToTiffAndItsReplaceRules()
         Dim sFile As String = Target(".tif")
         Assert.True(pelroriaImg.SaveImage(Filled(12, 8, Color.Red, PixelFormat.Format32bppArgb), sFile))
         Dim abHead() As Byte = File.ReadAllBytes(sFile).Take(2).ToArray
@@ -273,7 +273,7 @@ Public Class ImgCaldaRiaTests
     End Sub
 
     <Fact>
-    Public Sub I9_RotateFixSkewAndRotateJpeg()
+    Public Sub RotateFixSkewAndRotateJpeg()
         ' libgdiplus crashes rotating a 24bpp bitmap that a Graphics has drawn on, so these are 32bpp.
         Dim bmp As Bitmap = Filled(40, 20, Color.White, PixelFormat.Format32bppArgb)
         bmp.SetPixel(0, 0, Color.Black)

@@ -1,7 +1,7 @@
 Imports CommonLibrary
 Imports photoSwap
 
-' Jobs S1 to S3: the classes beside the show.
+' The classes beside the show: clsOptions, clsFile, PhotoDateComparer and clsPlayVInfo.
 Public Class PhotoSwapClassTests
     Implements IDisposable
 
@@ -20,7 +20,7 @@ Public Class PhotoSwapClassTests
     End Function
 
     <Fact>
-    Public Sub S1_FiltersOfClsOptions()
+    Public Sub FiltersOfClsOptions()
         Dim oOptions As New clsOptions
         oOptions.FileExtensions.AddRange({"jpg", "png"})
         Assert.False(oOptions.ExtFiltered("C:\photos\a.JPG"))
@@ -52,7 +52,7 @@ Public Class PhotoSwapClassTests
     End Sub
 
     <Fact>
-    Public Sub S1_SpeedStepCloneAndPlayOptions()
+    Public Sub SpeedStepCloneAndPlayOptions()
         Dim oOptions As New clsOptions
         oOptions.SlideShowSpeed = 1.3!
         Assert.Equal(1.25!, oOptions.SlideShowSpeed)
@@ -92,7 +92,7 @@ Public Class PhotoSwapClassTests
     End Sub
 
     <Fact>
-    Public Sub S2_ClsFileInstancesRotationAndCopyMessage()
+    Public Sub ClsFileInstancesRotationAndCopyMessage()
         Dim oFile As New clsFile
         Dim oOptions As New clsOptions With {.AutoRotate = True}
         Assert.False(oFile.FixRotation(oOptions))
@@ -121,7 +121,7 @@ Public Class PhotoSwapClassTests
     End Sub
 
     <Fact>
-    Public Sub S3_PhotoDateComparerAndVolumeInfoClone()
+    Public Sub PhotoDateComparerAndVolumeInfoClone()
         Dim cPhotos As New List(Of picInfo) From {Photo("b.jpg", "2021:01:01 00:00:00"), Photo("a.jpg", "2019:01:01 00:00:00"), Photo("c.jpg", "2022:01:01 00:00:00")}
         cPhotos.Sort(New PhotoDateComparer)
         Assert.Equal({"a.jpg", "b.jpg", "c.jpg"}, cPhotos.Select(Function(p) Path.GetFileName(p.PicturePath)))

@@ -1,7 +1,7 @@
 Imports velbeVel
 Imports CommonLibrary.modCommon
 
-' Jobs V2 to V7 in both registration dialogs: fRegister (app code "FHG") and fPSRegister ("PSM"),
+' Both registration dialogs: fRegister (app code "FHG") and fPSRegister ("PSM"),
 ' opened by License.Register as the programs open them. Both name their controls alike.
 Public Class RegistrationTests
     Implements IDisposable
@@ -44,7 +44,7 @@ Public Class RegistrationTests
     <Theory>
     <InlineData("FHG")>
     <InlineData("PSM")>
-    Public Sub V3_V4_V5_RequestFilledCheckedSavedAndShownForThePhone(ByVal sAppCode As String)
+    Public Sub RequestFilledCheckedSavedAndShownForThePhone(ByVal sAppCode As String)
         File.WriteAllText(Path.Combine(oEnv.AppPath, "LUInfo.bin"), "company name=ACME" & vbCrLf & "first name=Jane" & vbCrLf & "last name=Doe" & vbCrLf & "email=jane@acme.example" & vbCrLf)
         Dim sParentFile As String = Path.Combine(oEnv.AppPath, "..", "pelroriaUInfo.bin")
         File.WriteAllText(sParentFile, "email=old@acme.example" & vbCrLf)
@@ -89,7 +89,7 @@ Public Class RegistrationTests
     <Theory>
     <InlineData("FHG")>
     <InlineData("PSM")>
-    Public Sub V2_V6_V7_TrialActivationThenTheKeyPastedAndApplied(ByVal sAppCode As String)
+    Public Sub TrialActivationThenTheKeyPastedAndApplied(ByVal sAppCode As String)
         Dim bOffered As Boolean = True
         Register(sAppCode, False, Sub(f)
                                       Ctl(Of Button)(f, "cmdCTrial").PerformClick()

@@ -2,7 +2,7 @@ Imports CommonLibrary
 Imports photoSwap
 Imports picShow
 
-' Jobs P4 to P9: the show through photoSwaper, glossyBar, fFullScreen and the program's start.
+' The show through photoSwaper, glossyBar, fFullScreen and the program's start.
 Public Class ShowTests
     Implements IDisposable
 
@@ -53,7 +53,7 @@ Public Class ShowTests
     End Function
 
     <Fact>
-    Public Sub P4_StartShowsTheFolderInDateOrderAndAdvances()
+    Public Sub StartShowsTheFolderInDateOrderAndAdvances()
         Dim asBig() As String = BigPhotos()
         Jpeg(Path.Combine(sDir, "small.jpg"), 40, 30, Color.Blue, False, "2020:01:01 10:00:00")
         File.WriteAllText(Path.Combine(sDir, "notes.txt"), New String("x"c, 200000))
@@ -70,7 +70,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P4_DateFilterLeavesOutPhotosTakenOutsideTheRange()
+    Public Sub DateFilterLeavesOutPhotosTakenOutsideTheRange()
         Dim asBig() As String = BigPhotos()
         oOptions.SourceLocation = sDir
         oOptions.FileExtensions.Add("jpg")
@@ -81,7 +81,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P4_AMissingFolderHasNoPhotosToShow()
+    Public Sub AMissingFolderHasNoPhotosToShow()
         Using oDriver As New DialogDriver
             oDriver.AnswerMessageBox("OK")
             Assert.False(modMain.StartShow({Path.Combine(sDir, "missing"), "one.mp3"}))
@@ -90,7 +90,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P4_TheDateIsDrawnOnThePhotoAndAutoRotateTurnsIt()
+    Public Sub TheDateIsDrawnOnThePhotoAndAutoRotateTurnsIt()
         oOptions.AutoRotate = True
         oOptions.ShowPictureDate = True
         ' libgdiplus reads EXIF only from larger files, so the turned photo is noise; its EXIF is
@@ -120,7 +120,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P5_PauseShowsTheBarAndPlaySpaceOrLeavingResume()
+    Public Sub PauseShowsTheBarAndPlaySpaceOrLeavingResume()
         StartedShow(3)
         Dim oPhotoForm As fFullScreen = Open(Of fFullScreen).First
 
@@ -145,7 +145,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P6_SkipButtonsLandOnTheRightPhoto()
+    Public Sub SkipButtonsLandOnTheRightPhoto()
         StartedShow(30)
         Click(Open(Of fFullScreen).First.picPhoto)
         Dim aSteps = {New With {.Button = Bar.picPlus20, .Slide = 20}, New With {.Button = Bar.picMinus5, .Slide = 15},
@@ -163,7 +163,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P7_P8_SpeedAndSoundReachTheProgramAndTheTunePlayer()
+    Public Sub SpeedAndSoundReachTheProgramAndTheTunePlayer()
         BigPhotos()
         Assert.True(modMain.StartShow({sDir, "one.mp3", "two.mp3"}))
 
@@ -197,7 +197,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P9_EscOnThePhotoClosesTheShow()
+    Public Sub EscOnThePhotoClosesTheShow()
         StartedShow(2)
         Press(Open(Of fFullScreen).First, Keys.Escape)
         Assert.True(bFinished)
@@ -206,7 +206,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P9_TheStopButtonEndsTheProgram()
+    Public Sub TheStopButtonEndsTheProgram()
         BigPhotos()
         Using oEnv As New TestEnvironment, oDriver As New DialogDriver
             oDriver.Answer(Of fTrialActivation)(Sub(f) f.cmdCancel.PerformClick()) _
@@ -218,7 +218,7 @@ Public Class ShowTests
     End Sub
 
     <Fact>
-    Public Sub P9_AStopDuringAPhotoChangeEndsTheProgram()
+    Public Sub AStopDuringAPhotoChangeEndsTheProgram()
         BigPhotos()
         Dim tmStart As Date = Now
         Using oEnv As New TestEnvironment, oDriver As New DialogDriver

@@ -2,7 +2,7 @@ Imports picShow
 Imports velbeVel
 Imports CommonLibrary.modCommon
 
-' Jobs P1 to P3 through the program's start, V1 and V8 through velbeVel's own classes.
+' The program's start with its licence dialogs, and velbeVel's own classes.
 Public Class StartTests
     Implements IDisposable
 
@@ -17,7 +17,7 @@ Public Class StartTests
     End Function
 
     <Fact>
-    Public Sub P1_FirstRunOffersTheTrialAndActivateOpensThePSMRegistration()
+    Public Sub FirstRunOffersTheTrialAndActivateOpensThePSMRegistration()
         Dim sOffer As String = ""
         Using oDriver As New DialogDriver
             oDriver.Answer(Of fTrialActivation)(Sub(f)
@@ -33,7 +33,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub P1_LaterGoesOnWithoutRegistering()
+    Public Sub LaterGoesOnWithoutRegistering()
         Using oDriver As New DialogDriver
             oDriver.Answer(Of fTrialActivation)(Sub(f) f.cmdCancel.PerformClick())
             Assert.True(modMain.CheckLicense(oEnv.AppPath, oEnv.RegPath))
@@ -43,7 +43,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub P2_DemoLicenceWarnsAndRegisterNowOpensTheRegistration()
+    Public Sub DemoLicenceWarnsAndRegisterNowOpensTheRegistration()
         Licence().SaveNewInstall()
         Using oDriver As New DialogDriver
             oDriver.Answer(Of fWarning)(Sub(f) f.cmdOK.PerformClick()).Answer(Of fPSRegister)(Sub(f) f.Close())
@@ -58,7 +58,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub P3_TrialWithNoDaysLeftWarnsCancelEndsAndContinueOpensTheRegistration()
+    Public Sub TrialWithNoDaysLeftWarnsCancelEndsAndContinueOpensTheRegistration()
         ' The install is recorded 31 days ago; the trial is then activated through the registration.
         Dim oInstall As Process = Process.Start(New ProcessStartInfo("faketime", String.Format("-f -31d mono ""{0}"" install ""{1}"" ""{2}""", New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath, oEnv.RegPath, oEnv.AppPath)) With {.UseShellExecute = False, .RedirectStandardError = True})
         Dim sErrors As String = oInstall.StandardError.ReadToEnd
@@ -101,7 +101,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub V1_FirstUseRecordsSerialNumberAndWorkstationId()
+    Public Sub FirstUseRecordsSerialNumberAndWorkstationId()
         Assert.True(Licence().NewInstall)
         Using oDriver As New DialogDriver
             oDriver.Answer(Of fRegister)(Sub(f) f.Close())
@@ -113,7 +113,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub V8_FreshInstallReadsDemoAndKeyMakingNeedsTheAccessCode()
+    Public Sub FreshInstallReadsDemoAndKeyMakingNeedsTheAccessCode()
         Dim oNew As clsVelbeVel = Licence()
         oNew.SaveNewInstall()
         Dim oLicence As clsVelbeVel = Licence()
