@@ -89,7 +89,7 @@ Partial Public Class fRegister
         End Try
     End Sub
 
-    Private Sub frmRegister_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fRegister_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The input groups are parked far off-screen rather than hidden. Only the current-info
             ' group is placed at the top left when the dialog opens.
