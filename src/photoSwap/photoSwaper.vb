@@ -1,7 +1,6 @@
 Imports CommonLibrary
 Imports System.Windows.Forms
 Imports System.Drawing.Drawing2D
-Imports System.Drawing.Imaging
 Imports imgCaldaRia
 
 Partial Public Class photoSwaper
